@@ -1,0 +1,6 @@
+Namespace LordaRio
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace
