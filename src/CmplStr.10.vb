@@ -342,5 +342,73 @@ Chiudi:
 
     End Sub
 
+    ''' <summary>
+    ''' Same rules as ElmnSz, for the section named in the name box or label of a panel. The
+    ''' panel's boxes are emptied and its area and inertia labels reset.
+    ''' </summary>
+    Sub ElmnSzPannello(ByVal Nome As Control)
+
+        Dim a As Integer
+        Dim b As Integer
+        Dim X As Integer
+        Dim Y As Integer
+
+        If Nome.Text = "Rett 30x50" Then
+            MsgBox("Questa sezione è inserita di default e non è possibile eliminarla")
+            Exit Sub
+        End If
+
+        For b = 1 To UBound(MatriceTRePIL, 1)
+            If MatriceTRePIL(b, 1) = Nothing Then Exit For
+        Next
+
+        For a = 1 To b - 1
+            If MatriceTRePIL(a, 15) = Nome.Text Then
+                MsgBox("Questa sezione è in uso e non è possibile eliminarla")
+                Exit Sub
+            End If
+        Next
+
+        For a = 1 To UBound(Sezioni, 1)
+            If Sezioni(a, 2) = Nome.Text Then
+                For X = a + 1 To UBound(Sezioni, 1)
+                    For Y = 1 To 20
+                        Sezioni(X - 1, Y) = Sezioni(X, Y)
+                    Next Y
+                Next X
+                Exit For
+            End If
+        Next a
+
+        For Each Campo As Control In Nome.Parent.Controls
+            If TypeOf Campo Is TextBox Then Campo.Text = ""
+            If Campo.Name.StartsWith("LabelArea") Or Campo.Name.StartsWith("LabelInerzia") Then Campo.Text = "-"
+        Next
+        If TypeOf Nome Is Label Then Nome.Text = "-"
+
+        AggiornaPerSezioni()
+
+    End Sub
+
+    Public Sub ElmnSzIHC()
+        ElmnSzPannello(PRINCIPALE.LabelNomeIPEHE)
+    End Sub
+
+    Public Sub ElmnSzCirc()
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezCirc)
+    End Sub
+
+    Public Sub ElmnSzTubCirc()
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezTubCirc)
+    End Sub
+
+    Public Sub ElmnSzT()
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezT)
+    End Sub
+
+    Public Sub ElmnSzL()
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezL)
+    End Sub
+
 
 End Module

@@ -516,4 +516,84 @@ Partial Module CmplStr
 
     End Sub
 
+    ''' <summary>
+    ''' Deletes the distributed or thermal load named in TextBoxNomeCar (Button10, Button11).
+    ''' </summary>
+    Sub ElmnCrc()
+        If EliminaCarico(START.PRINCIPALE.TextBoxNomeCar.Text) Then
+            START.PRINCIPALE.TextBoxNomeCar.Text = ""
+            START.PRINCIPALE.TextBoxCarDis.Text = ""
+            START.PRINCIPALE.TextBoxCarTer.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the concentrated load named in TextBoxNomeCarCon (Button13).
+    ''' </summary>
+    Sub ElmnCrcCntr()
+        If EliminaCarico(START.PRINCIPALE.TextBoxNomeCarCon.Text) Then
+            START.PRINCIPALE.TextBoxNomeCarCon.Text = ""
+            START.PRINCIPALE.TextBoxCarCon.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Removes the row of Carichi named Nome, unless it is the default load or a node (columns
+    ''' 6-11 of Nodi), an element (columns 17-22 of MatriceTRePIL) or a combination uses it.
+    ''' Later rows move up one place. Returns False when the load is refused.
+    ''' </summary>
+    Function EliminaCarico(ByVal Nome As String) As Boolean
+        Dim i, j, k As Integer
+
+        If Nome = "Distr 200 kg/mq" Then
+            If PRINCIPALE.RadioButton1.Checked = True Then
+                MsgBox("Questo carico è inserito di default e non è possibile eliminarlo")
+            Else
+                MsgBox("This load is a default one and cannot be deleted")
+            End If
+            Return False
+        End If
+
+        For i = 1 To UBound(Nodi, 1)
+            If Nodi(i, 1) = Nothing Then Exit For
+            For j = 6 To 11
+                If Nodi(i, j) = Nome Then GoTo InUso
+            Next j
+        Next i
+        For i = 1 To UBound(MatriceTRePIL, 1)
+            If MatriceTRePIL(i, 1) = Nothing Then Exit For
+            For j = 17 To 22
+                If MatriceTRePIL(i, j) = Nome Then GoTo InUso
+            Next j
+        Next i
+        For i = 1 To UBound(Combinazioni, 1)
+            If Combinazioni(i, 1) = Nothing Then Exit For
+            For j = 3 To 21 Step 2
+                If Combinazioni(i, j) = Nome Then GoTo InUso
+            Next j
+        Next i
+
+        For i = 1 To UBound(Carichi, 1)
+            If Carichi(i, 2) = Nome Then
+                For k = i + 1 To UBound(Carichi, 1)
+                    For j = 1 To 20
+                        Carichi(k - 1, j) = Carichi(k, j)
+                    Next j
+                Next k
+                Exit For
+            End If
+        Next i
+
+        Call aggiornaPerCarichi()
+        Return True
+
+InUso:
+        If PRINCIPALE.RadioButton1.Checked = True Then
+            MsgBox("Questo carico è in uso e non è possibile eliminarlo")
+        Else
+            MsgBox("This load is in use and cannot be deleted")
+        End If
+        Return False
+    End Function
+
 End Module

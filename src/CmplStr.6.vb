@@ -1,7 +1,6 @@
 Partial Module CmplStr
     ' NUOVE VARIABILI
 
-    Public Sezioni As Object(,)
 
     Sub NvSzRtt()
 
@@ -57,8 +56,8 @@ Partial Module CmplStr
 
         ' The text converts implicitly to a number, so c holds the base and a the height. Abs
         ' turns a negative entry positive.
-        c = Math.Abs(PRINCIPALE.TextBoxBaseRett.Text)
-        a = Math.Abs(PRINCIPALE.TextBoxAltRett.Text)
+        c = Math.Abs(CDbl(PRINCIPALE.TextBoxBaseRett.Text))
+        a = Math.Abs(CDbl(PRINCIPALE.TextBoxAltRett.Text))
         ' AREA ' 
         area = (c * a)
         ' INERZIA X-X: MOMENTO D'INERZIA rispetto asse baricentrico orizzontale '

@@ -52,7 +52,7 @@ Partial Module CmplStr
 
         ' The text is converted to a number implicitly, and Abs turns a negative diameter into a
         ' positive one.
-        Diam = System.Math.Abs(START.PRINCIPALE.TextBoxDiamCirc.Text)
+        Diam = System.Math.Abs(CDbl(START.PRINCIPALE.TextBoxDiamCirc.Text))
         ' For diameter 10: 5^2 * 3.14 = 78.5. The unrounded diameter is used, while column 3
         ' stores it rounded to 2 decimals.
         Area = ((Diam / 2) ^ 2) * (3.14)

@@ -1,4 +1,3 @@
-Imports Structura = STRUCTURA.CmplStr
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports Excel = Microsoft.Office.Interop.Excel
@@ -12,7 +11,7 @@ Imports Autodesk.AutoCAD.Geometry
 Imports System.Drawing
 Imports System.Windows.Forms
 
-Partial Friend Module CmplStr  'This module is shared by all the forms of the Application
+Partial Module CmplStr  'This module is shared by all the forms of the Application
 
 #Region "CREAZIONE NUOVA SEZIONE DI INPUT dalla finestra DATI SEZ."
     'SEZIONE CIRCOLARE
@@ -59,8 +58,8 @@ Partial Friend Module CmplStr  'This module is shared by all the forms of the Ap
         Dim AREA As Double
         ' The text is converted to a number implicitly, and Abs turns a negative entry into a
         ' positive one.
-        d = Math.Abs(START.PRINCIPALE.TextBoxDiamTubCirc.Text)
-        l = Math.Abs(START.PRINCIPALE.TextBoxSpessTubCirc.Text)
+        d = Math.Abs(CDbl(START.PRINCIPALE.TextBoxDiamTubCirc.Text))
+        l = Math.Abs(CDbl(START.PRINCIPALE.TextBoxSpessTubCirc.Text))
         ' Area of a ring as outer disc minus inner disc with pi taken as 3.14. For d = 100 and l =
         ' 5: 7850 - 6358.5 = 1491.5.
         SUP = ((d / 2) ^ 2) * 3.14
@@ -162,17 +161,17 @@ Partial Friend Module CmplStr  'This module is shared by all the forms of the Ap
         End If
         ' Values come from the profile labels. Dimensions are divided by 10 when stored, e.g. 300
         ' becomes 30.
-        Ba = Math.Abs(START.PRINCIPALE.LabelBIPEHE.Text)
-        Ha = Math.Abs(START.PRINCIPALE.LabelHIPEHE.Text)
-        Aa = Math.Abs(START.PRINCIPALE.LabelAreaIPEHE.Text)
-        Jxa = Math.Abs(START.PRINCIPALE.LabelIxIPEHE.Text)
-        Jya = Math.Abs(START.PRINCIPALE.LabelIyIPEHE.Text)
-        Jza = Math.Abs(START.PRINCIPALE.LabelIzIPEHE.Text)
-        r = Math.Abs(START.PRINCIPALE.LabelspessAnima.Text)
-        s = Math.Abs(START.PRINCIPALE.LabelspessAla.Text)
+        Ba = Math.Abs(CDbl(START.PRINCIPALE.LabelBIPEHE.Text))
+        Ha = Math.Abs(CDbl(START.PRINCIPALE.LabelHIPEHE.Text))
+        Aa = Math.Abs(CDbl(START.PRINCIPALE.LabelAreaIPEHE.Text))
+        Jxa = Math.Abs(CDbl(START.PRINCIPALE.LabelIxIPEHE.Text))
+        Jya = Math.Abs(CDbl(START.PRINCIPALE.LabelIyIPEHE.Text))
+        Jza = Math.Abs(CDbl(START.PRINCIPALE.LabelIzIPEHE.Text))
+        r = Math.Abs(CDbl(START.PRINCIPALE.LabelspessAnima.Text))
+        s = Math.Abs(CDbl(START.PRINCIPALE.LabelspessAla.Text))
         ' "-" means the profile has no centroid distance, and column 15 then gets "////".
         If START.PRINCIPALE.LabelDistBordBaricen.Text <> "-" Then
-            dx = Math.Abs(START.PRINCIPALE.LabelDistBordBaricen.Text)
+            dx = Math.Abs(CDbl(START.PRINCIPALE.LabelDistBordBaricen.Text))
         End If
         For i = 1 To UBound(Sezioni, 1)
             If Sezioni(i, 2) = "" Then

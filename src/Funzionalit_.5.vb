@@ -18,8 +18,8 @@ Partial Module Funzionalità
     '********'
 
     Public Sub CreaElementoT(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, _
-                             ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA, ByVal LAMBDATRASP, _
-                             ByVal k As Integer, ByVal acCurDb)
+                             ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, _
+                             ByVal k As Integer, ByVal acCurDb As Database)
         'matrici appoggio
         Dim aaXIa(3), aaXIb(3), aaXIc(3), aaXId(3), aaXIe(3), aaXIf(3), aaXIg(3), aaXIh(3), aaXIk(3) As Double
         Dim aa1(3), aa2(3), aa3(3), aa4(3), aa5(3), aa6(3), aa7(3), aa8(3), aa9(3) As Double
@@ -185,6 +185,100 @@ Partial Module Funzionalità
             AcTrans.Commit()
             ' After commit, the current layer goes back to "0" so later drawing does not land on
             ' the structure layer.
+            LayerName = "0"
+            acCurDb.Clayer = acLayTab(LayerName)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Sweeps an L section along the element, as CreaElementoT does for a T. Column 3 is the
+    ''' horizontal leg, column 4 the height, column 9 the thickness of the horizontal leg and
+    ''' column 10 that of the vertical leg, as NvSzL stores them.
+    ''' </summary>
+    Public Sub CreaElementoL(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, _
+                             ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, _
+                             ByVal k As Integer, ByVal acCurDb As Database)
+
+        Dim cmplB As Double = CmplStr.Sezioni(k, 3)
+        Dim cmplH As Double = CmplStr.Sezioni(k, 4)
+        Dim cmplSb As Double = CmplStr.Sezioni(k, 9)
+        Dim cmplSh As Double = CmplStr.Sezioni(k, 10)
+        ' Centroid from the outer faces of the vertical leg (yG) and of the horizontal leg (zG),
+        ' as in NvSzL.
+        Dim area As Double = cmplB * cmplH - (cmplH - cmplSb) * (cmplB - cmplSh)
+        Dim yG As Double = (cmplSb * cmplB ^ 2 / 2 + (cmplH - cmplSb) * cmplSh ^ 2 / 2) / area
+        Dim zG As Double = (cmplSh * cmplH ^ 2 / 2 + (cmplB - cmplSh) * cmplSb ^ 2 / 2) / area
+
+        ' Outline in local axes (x along the element), from the outer corner round and back to it,
+        ' so the polyline closes.
+        Dim yL() As Double = {0, cmplB, cmplB, cmplSh, cmplSh, 0, 0}
+        Dim zL() As Double = {0, 0, cmplSb, cmplSb, cmplH, cmplH, 0}
+        Dim aa(3), aaXI(3) As Double
+        Dim ptCol As New Point3dCollection
+
+        For p As Integer = 0 To 6
+            aa(1) = 0
+            aa(2) = yL(p) - yG
+            aa(3) = zL(p) - zG
+            aaXI(1) = Xi
+            aaXI(2) = Yi
+            aaXI(3) = Zi
+            For j As Integer = 1 To 3
+                For i As Integer = 1 To 3
+                    aaXI(j) += LAMBDATRASP(j, i) * aa(i)
+                Next i
+            Next j
+            ptCol.Add(New Point3d(aaXI(1), aaXI(2), aaXI(3)))
+        Next p
+
+        Using AcTrans As Transaction = acCurDb.TransactionManager.StartTransaction()
+            Dim AcBloTab As BlockTable
+            AcBloTab = AcTrans.GetObject(acCurDb.BlockTableId, OpenMode.ForRead)
+            Dim AcBloTabRec As BlockTableRecord
+            AcBloTabRec = AcTrans.GetObject(AcBloTab(BlockTableRecord.ModelSpace), OpenMode.ForWrite)
+            Dim acLayTab As LayerTable
+            acLayTab = AcTrans.GetObject(acCurDb.LayerTableId, OpenMode.ForRead)
+            Dim LayerName As String
+            LayerName = "Struttura 3D"
+            If acLayTab.Has(LayerName) = True Then
+                acCurDb.Clayer = acLayTab.Item(LayerName)
+            End If
+            Dim plWidPl As New Polyline3d
+            plWidPl.SetDatabaseDefaults()
+            plWidPl.ColorIndex = 5
+            AcBloTabRec.AppendEntity(plWidPl)
+            AcTrans.AddNewlyCreatedDBObject(plWidPl, True)
+            For Each Pto As Point3d In ptCol
+                Dim ptPl As New PolylineVertex3d(Pto)
+                plWidPl.AppendVertex(ptPl)
+                AcTrans.AddNewlyCreatedDBObject(ptPl, True)
+            Next
+            Dim curves As New DBObjectCollection
+            curves.Add(plWidPl)
+            Dim reg As New DBObjectCollection
+            reg = Autodesk.AutoCAD.DatabaseServices.Region.CreateFromCurves(curves)
+            Dim reg0 As Autodesk.AutoCAD.DatabaseServices.Region = reg(0)
+            AcBloTabRec.AppendEntity(reg0)
+            AcTrans.AddNewlyCreatedDBObject(reg0, True)
+
+            Dim ptLine As New Line(New Point3d(Xi, Yi, Zi), New Point3d(Xk, Yk, Zk))
+            ptLine.SetDatabaseDefaults()
+            AcBloTabRec.AppendEntity(ptLine)
+            AcTrans.AddNewlyCreatedDBObject(ptLine, True)
+
+            Dim estrusione As New Solid3d
+            Dim so As New SweepOptions()
+            estrusione.SetDatabaseDefaults()
+            estrusione.CreateSweptSolid(reg0, ptLine, so)
+            estrusione.ColorIndex = 9
+            AcBloTabRec.AppendEntity(estrusione)
+            AcTrans.AddNewlyCreatedDBObject(estrusione, True)
+
+            reg0.Erase()
+            ptLine.Erase()
+            plWidPl.Erase()
+
+            AcTrans.Commit()
             LayerName = "0"
             acCurDb.Clayer = acLayTab(LayerName)
         End Using

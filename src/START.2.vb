@@ -2812,7 +2812,7 @@ Partial Module START
             ' 24 become entries 0 to 23, header row 25 is skipped, and HE 100 B in row 26 becomes
             ' entry 24. The profile designations written above are all distinct, so a name taken
             ' from the list matches one row in column 0.
-            ComboBoxProfiliIPEHE.Items.Add(SezioniAcciaio(N_A, 0))
+            PRINCIPALE.ComboBoxProfiliIPEHE.Items.Add(SezioniAcciaio(N_A, 0))
 
         Next
 

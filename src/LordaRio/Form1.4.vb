@@ -45,7 +45,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Call RichiamaElemento()
 
     End Sub
@@ -54,7 +54,7 @@ Partial Public Class Form1
     ''' Fills the distributed and thermal load boxes of PRINCIPALE from the stored row whose name
     ''' matches the chosen entry.
     ''' </summary>
-    Private Sub ComboBoxCarPres_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxCarPres_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxCarPres.SelectedIndexChanged
         'MODIFICA CARICO PRESENTE
         PRINCIPALE.TextBoxNomeCar.Text = PRINCIPALE.ComboBoxCarPres.Text
         ' There is no Exit For. If several rows share the name, each one overwrites what it
@@ -135,12 +135,12 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Call NvCrcDstr()
 
 
     End Sub
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Call NvCrcCnctr()
 
     End Sub
@@ -189,23 +189,23 @@ Partial Public Class Form1
                 ' The first seven characters hold kind and axis, e.g. "CarMomY" in "CarMomYVar".
                 ' Type and axis are set separately, so a code matching none of these keeps the
                 ' axis button checked before.
-                If Left(Carichi(i, 1), 7) = "CarConX" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarConX" Then
 
                     PRINCIPALE.OptionButtonCarConX.Checked = True
                 End If
-                If Left(Carichi(i, 1), 7) = "CarConY" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarConY" Then
                     PRINCIPALE.OptionButtonCarConY.Checked = True
                 End If
-                If Left(Carichi(i, 1), 7) = "CarConZ" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarConZ" Then
                     PRINCIPALE.OptionButtonCarConZ.Checked = True
                 End If
-                If Left(Carichi(i, 1), 7) = "CarMomX" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarMomX" Then
                     PRINCIPALE.OptionButtonCarMomX.Checked = True
                 End If
-                If Left(Carichi(i, 1), 7) = "CarMomY" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarMomY" Then
                     PRINCIPALE.OptionButtonCarMomY.Checked = True
                 End If
-                If Left(Carichi(i, 1), 7) = "CarMomZ" Then
+                If Strings.Left(Carichi(i, 1), 7) = "CarMomZ" Then
                     PRINCIPALE.OptionButtonCarMomZ.Checked = True
                 End If
 
@@ -277,7 +277,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         'ELIMINA CREATO POLILINEA CARICO DISTRIBUITO
         Call ElmnCrc()
     End Sub
@@ -291,12 +291,12 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         Call AggStrGlb()
 
     End Sub
 
-    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
         Call ClcStc()
 
     End Sub
@@ -310,7 +310,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
 
         ' If none of the three display options is chosen, nothing is drawn and the user is sent to
         ' the general panel.
@@ -335,27 +335,27 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
         Call EliminaStruttura3D()
 
     End Sub
 
-    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
         Call NumeraAste()
 
     End Sub
 
-    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
         Call EliminaTestoAste()
 
     End Sub
 
-    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
         Call NumeraNodi()
 
     End Sub
 
-    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
         Call EliminaTestoNodi()
 
     End Sub
@@ -365,7 +365,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         'ELIMINA CREATO POLILINEA CARICO CONCENTRATO
         Call ElmnCrcCntr()
 

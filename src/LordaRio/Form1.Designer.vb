@@ -7,6 +7,10 @@ Partial Class Form1
     '''</summary>
     Private components As System.ComponentModel.IContainer
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Label88 As System.Windows.Forms.Label
     Friend WithEvents Label87 As System.Windows.Forms.Label
     Friend WithEvents Label86 As System.Windows.Forms.Label

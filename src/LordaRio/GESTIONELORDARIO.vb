@@ -23,12 +23,12 @@ Public Class LordaRioApp
         Dim strModuleFilepath As String = asm.FullyQualifiedName
 
         Try
-            ' Cutting at the last backslash twice moves up two levels. For example, C:\A\B\x.dll
+            ' Cutting at the last path separator twice moves up two levels. For example, C:\A\B\x.dll
             ' becomes C:\A\B and then C:\A, and the bitmaps are looked up in that folder. With
-            ' fewer than two backslashes, LastIndexOf returns -1 and Substring throws. The handler
+            ' fewer than two separators, LastIndexOf returns -1 and Substring throws. The handler
             ' below then exits without creating a toolbar.
-            strModuleFilepath = strModuleFilepath.Substring(0, strModuleFilepath.LastIndexOf("\"))
-            strModuleFilepath = strModuleFilepath.Substring(0, strModuleFilepath.LastIndexOf("\"))
+            strModuleFilepath = strModuleFilepath.Substring(0, strModuleFilepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            strModuleFilepath = strModuleFilepath.Substring(0, strModuleFilepath.LastIndexOf(IO.Path.DirectorySeparatorChar))
         Catch
             MsgBox("Error with Module Path")
             Exit Sub
