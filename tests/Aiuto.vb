@@ -96,6 +96,34 @@ Public Module Aiuto
         Combo.SelectedIndex = Combo.Items.IndexOf(Testo)
     End Sub
 
+    ''' <summary>Draws a point (host POINT) and assigns it as a node, fixed or free; gives its handle.</summary>
+    Public Function Nodo(Punto As String, Optional Bloccato As Boolean = False) As String
+        Dim Maniglia As String = Comando("POINT " & Punto)
+        If Bloccato Then P.OptionButtonNodiBloc.Checked = True Else P.OptionButtonNodiLib.Checked = True
+        Clicca(P.Button2, Maniglia)
+        Return Maniglia
+    End Function
+
+    ''' <summary>Draws a line (host LINE) and assigns it as a beam/column; gives its handle.</summary>
+    Public Function Asta(Da As String, A As String, Optional Sezione As String = "Rett 30x50", Optional Materiale As String = "CALCESTRUZZO tipo") As String
+        Dim Maniglia As String = Comando("LINE " & Da & " " & A)
+        Scegli(P.ComboBoxTRPilSez, Sezione)
+        Scegli(P.ComboBoxTRPilMat, Materiale)
+        Clicca(P.Button4, Maniglia)
+        Return Maniglia
+    End Function
+
+    ''' <summary>Saves a load combination of (load, factor) pairs and makes it the active one.</summary>
+    Public Sub Combinazione(Nome As String, ParamArray CarichiEFattori() As Object)
+        P.TextBoxNomeCombCar.Text = Nome
+        For k As Integer = 0 To CarichiEFattori.Length \ 2 - 1
+            P.Controls.Find("ComboBoxCombCar" & (k + 1), True)(0).Text = CStr(CarichiEFattori(2 * k))
+            P.Controls.Find("TextBoxMoltCombCar" & (k + 1), True)(0).Text = CStr(CarichiEFattori(2 * k + 1))
+        Next
+        Clicca(P.Button64)
+        Scegli(P.ComboBoxCalcCombcar, Nome)
+    End Sub
+
     Private Sub AvviaRisposte()
         If Orologio IsNot Nothing Then Return
         Orologio = New Timer With {.Interval = 20}
