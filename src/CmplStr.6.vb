@@ -54,7 +54,7 @@ Partial Module CmplStr
             Exit Sub
         End If
 
-        ' The text converts implicitly to a number, so c holds the base and a the height. Abs
+        ' CDbl converts the text to a number, so c holds the base and a the height. Abs
         ' turns a negative entry positive.
         c = Math.Abs(CDbl(PRINCIPALE.TextBoxBaseRett.Text))
         a = Math.Abs(CDbl(PRINCIPALE.TextBoxAltRett.Text))

@@ -50,7 +50,7 @@ Partial Module CmplStr
             Exit Sub
         End If
 
-        ' The text is converted to a number implicitly, and Abs turns a negative diameter into a
+        ' CDbl converts the text to a number, and Abs turns a negative diameter into a
         ' positive one.
         Diam = System.Math.Abs(CDbl(START.PRINCIPALE.TextBoxDiamCirc.Text))
         ' For diameter 10: 5^2 * 3.14 = 78.5. The unrounded diameter is used, while column 3

@@ -56,7 +56,7 @@ Partial Module CmplStr  'This module is shared by all the forms of the Applicati
         Dim SUP As Double
         Dim INF As Double
         Dim AREA As Double
-        ' The text is converted to a number implicitly, and Abs turns a negative entry into a
+        ' CDbl converts the text to a number, and Abs turns a negative entry into a
         ' positive one.
         d = Math.Abs(CDbl(START.PRINCIPALE.TextBoxDiamTubCirc.Text))
         l = Math.Abs(CDbl(START.PRINCIPALE.TextBoxSpessTubCirc.Text))
