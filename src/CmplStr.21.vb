@@ -237,9 +237,9 @@ Partial Module Funzionalità
                     Coord_Z2 = CmplStr.MatriceTRePIL(j, 13)
 
                     D = 3.14159265358979
-                    ' RotX is in degrees, from column 28 of MatriceElementiGlob. Worked case: 90
+                    ' RotX is in degrees, from column 28 of MatriceTRePIL. Worked case: 90
                     ' becomes about 1.5708 rad.
-                    RotX = CmplStr.MatriceElementiGlob(j, 28)
+                    RotX = CmplStr.MatriceTRePIL(j, 28)
 
                     'GRADi RADianti cos(Beta)           Sin(Beta)
                     'Rad =             D * Grad / 180   DlCos(Rad)=Cos_Beta DlSin(Rad)=Sin_Beta DlSin --->  Singamma_1
