@@ -2,8 +2,6 @@
 ' panels, and distributed and concentrated loads shown in the drawing.
 Imports AcadHost
 Imports Autodesk.AutoCAD.DatabaseServices
-Imports Autodesk.AutoCAD.Geometry
-Imports STRUCTURA
 
 Public Class CarichiTest
 
@@ -202,11 +200,11 @@ Public Class CarichiTest
         P.ComboBoxTRPilCar1.Text = "Neve"
         P.TextBoxMoltInterasTrePil1.Text = "1"
         Asta("0,0,0", "400,0,0")
-        For k As Integer = 1 To 10
+        For k As Integer = 3 To 10
             P.Controls.Find("ComboBoxCombCar" & k, True)(0).Text = ""
             P.Controls.Find("TextBoxMoltCombCar" & k, True)(0).Text = ""
         Next
-        Combinazione("C1", "Vento", 1.5)
+        Combinazione("C1", "PESO PROPRIO", 1, "Vento", 1.5)
         Dim Prima As String() = Tabella()
         Messaggi.Clear()
 
