@@ -142,7 +142,7 @@ Partial Module CmplStr
         Ix11 = HTaglio * System.Math.Pow(H - BTaglio, 3) / 12 + (H - BTaglio) * HTaglio * System.Math.Pow(Yc1, 2)
         Ix22 = (B * System.Math.Pow(BTaglio, 3)) / 12 + B * BTaglio * System.Math.Pow((Yc2 - BTaglio / 2), 2)
         Iy11 = (BTaglio * System.Math.Pow((B - HTaglio), 3)) / 12 + (B - HTaglio) * BTaglio * System.Math.Pow(Xc1, 2)
-        Iy22 = Bx1 * System.Math.Pow(HTaglio, 3) / 12 + H * HTaglio * System.Math.Pow((Xc2 - HTaglio / 2), 2)
+        Iy22 = H * System.Math.Pow(HTaglio, 3) / 12 + H * HTaglio * System.Math.Pow((Xc2 - HTaglio / 2), 2)
         Ix = Ix11 + Ix22
         Iy = Iy11 + Iy22
         ' Sum of length·t³/3 over the two legs, counting the corner once. In the example above
