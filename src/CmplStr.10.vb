@@ -343,10 +343,10 @@ Chiudi:
     End Sub
 
     ''' <summary>
-    ''' Same rules as ElmnSz, for the section named in the name box or label of a panel. The
-    ''' panel's boxes are emptied and its area and inertia labels reset.
+    ''' Same rules as ElmnSz, for the section named in the name box or label Nome. Then Nome and
+    ''' the fields of Campi are cleared: text boxes emptied, labels reset to "-".
     ''' </summary>
-    Sub ElmnSzPannello(ByVal Nome As Control)
+    Sub ElmnSzPannello(ByVal Nome As Control, ByVal ParamArray Campi() As Control)
 
         Dim a As Integer
         Dim b As Integer
@@ -380,34 +380,37 @@ Chiudi:
             End If
         Next a
 
-        For Each Campo As Control In Nome.Parent.Controls
-            If TypeOf Campo Is TextBox Then Campo.Text = ""
-            If Campo.Name.StartsWith("LabelArea") Or Campo.Name.StartsWith("LabelInerzia") Then Campo.Text = "-"
+        For Each Campo As Control In Campi.Append(Nome)
+            If TypeOf Campo Is TextBox Then Campo.Text = "" Else Campo.Text = "-"
         Next
-        If TypeOf Nome Is Label Then Nome.Text = "-"
 
         AggiornaPerSezioni()
 
     End Sub
 
     Public Sub ElmnSzIHC()
-        ElmnSzPannello(PRINCIPALE.LabelNomeIPEHE)
+        ElmnSzPannello(PRINCIPALE.LabelNomeIPEHE, PRINCIPALE.LabelHIPEHE, PRINCIPALE.LabelBIPEHE, PRINCIPALE.LabelspessAnima, PRINCIPALE.LabelspessAla,
+                       PRINCIPALE.LabelAreaIPEHE, PRINCIPALE.LabelDistBordBaricen, PRINCIPALE.LabelIxIPEHE, PRINCIPALE.LabelIyIPEHE, PRINCIPALE.LabelIzIPEHE)
     End Sub
 
     Public Sub ElmnSzCirc()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezCirc)
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezCirc, PRINCIPALE.TextBoxDiamCirc,
+                       PRINCIPALE.LabelAreaSezCirc, PRINCIPALE.LabelInerziaXSezCirc, PRINCIPALE.LabelInerziaYSezCirc, PRINCIPALE.LabelInerziaZSezCirc)
     End Sub
 
     Public Sub ElmnSzTubCirc()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezTubCirc)
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezTubCirc, PRINCIPALE.TextBoxDiamTubCirc, PRINCIPALE.TextBoxSpessTubCirc,
+                       PRINCIPALE.LabelAreaSezTubCirc, PRINCIPALE.LabelInerziaXSezTubCirc, PRINCIPALE.LabelInerziaYSezTubCirc, PRINCIPALE.LabelInerziaZSezTubCirc)
     End Sub
 
     Public Sub ElmnSzT()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezT)
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezT, PRINCIPALE.TextBoxBaseT, PRINCIPALE.TextBoxAltT, PRINCIPALE.TextBoxSpessBaseT, PRINCIPALE.TextBoxSpessAltT,
+                       PRINCIPALE.LabelAreaSezT, PRINCIPALE.LabelInerziaXSezT, PRINCIPALE.LabelInerziaYSezT, PRINCIPALE.LabelInerziaZSezT)
     End Sub
 
     Public Sub ElmnSzL()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezL)
+        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezL, PRINCIPALE.TextBoxBaseL, PRINCIPALE.TextBoxAltL, PRINCIPALE.TextBoxSpessBaseL, PRINCIPALE.TextBoxSpessAltL,
+                       PRINCIPALE.LabelAreaSezL, PRINCIPALE.LabelInerziaXSezL, PRINCIPALE.LabelInerziaYSezL, PRINCIPALE.LabelInerziaZSezL)
     End Sub
 
 
