@@ -65,12 +65,12 @@ Partial Module CmplStr
             End If
         Next k
 
-        ' This runs even when no row matched, so every call that passes the two checks refreshes
-        ' and empties the three combo boxes.
-        AggiornaPerMateriali()
+        ' This runs even when no row matched, so every call that passes the two checks empties
+        ' and refills the three combo boxes.
         START.PRINCIPALE.ComboBoxMatPres.Items.Clear()
         START.PRINCIPALE.ComboBoxTRPilMat.Items.Clear()
         START.PRINCIPALE.ComboBoxTRFMat.Items.Clear()
+        AggiornaPerMateriali()
     End Sub
 
 
