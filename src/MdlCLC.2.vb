@@ -636,6 +636,11 @@ Partial Module MdlCLC
                     Next
                 Next
             End If
+            If NodiMdl(NodoJ, 2) = "NodoBloc" Then
+                For Rg = 0 To 5
+                    MassGlob(6 * NodoJ - 5 + Rg, 6 * NodoJ - 5 + Rg) = 1.0E-18
+                Next
+            End If
         Next
 
         'Vincoli dei Nodi Bloccati
