@@ -1178,8 +1178,9 @@ Partial Module MdlCLC
             Next
 
             '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<
+            ' The modal mass takes all six DOFs of each node, the rotations (mass 0.1) too.
             For CtrBocc = 1 To (UboundVetMassPartecip / NumSpostXAnalModSpettr)
-                For PresModSpo = 0 To 2
+                For PresModSpo = 0 To 5
                     SommaAutovsq = SommaAutovsq + AutovsqxMXVk(6 * CtrBocc - (6 - 1) + PresModSpo)
                     MassGamma = MassGamma + MXAutovsq(6 * CtrBocc - (6 - 1) + PresModSpo)
 
