@@ -636,6 +636,11 @@ Partial Module MdlCLC
                     Next
                 Next
             End If
+            If NodiMdl(NodoJ, 2) = "NodoBloc" Then
+                For Rg = 0 To 5
+                    MassGlob(6 * NodoJ - 5 + Rg, 6 * NodoJ - 5 + Rg) = 1.0E-18
+                Next
+            End If
         Next
 
         'Vincoli dei Nodi Bloccati
@@ -1173,8 +1178,9 @@ Partial Module MdlCLC
             Next
 
             '<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<
+            ' The modal mass takes all six DOFs of each node, the rotations (mass 0.1) too.
             For CtrBocc = 1 To (UboundVetMassPartecip / NumSpostXAnalModSpettr)
-                For PresModSpo = 0 To 2
+                For PresModSpo = 0 To 5
                     SommaAutovsq = SommaAutovsq + AutovsqxMXVk(6 * CtrBocc - (6 - 1) + PresModSpo)
                     MassGamma = MassGamma + MXAutovsq(6 * CtrBocc - (6 - 1) + PresModSpo)
 
