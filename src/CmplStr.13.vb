@@ -163,7 +163,7 @@ Partial Module CmplStr
                         If START.PRINCIPALE.RadioButton1.Checked = True Then
                             MsgBox("Alcuni elementi selezionati non sono punti e saranno ignorati.")
                         Else
-                            MsgBox("Some selected elements are not lines and will be ignored.")
+                            MsgBox("Some selected elements are not points and will be ignored.")
                         End If
                         OverruleNodes = True
                     End If

@@ -141,8 +141,8 @@ Partial Public Module CmplStr
                     ' The new line starts at the old end point, which is the lower one, so it
                     ' reverses the erased line.
                     Lin = New Line(PuntoF, PuntoI)
-                    Lin.ColorIndex = MatriceTRePil(N, 27)
                     Lin.SetDatabaseDefaults()
+                    Lin.ColorIndex = MatriceTRePil(N, 27)
                     btr.AppendEntity(Lin)
                     tr.AddNewlyCreatedDBObject(Lin, True)
                     tr.Commit()
