@@ -27,42 +27,42 @@ Partial Module CmplStr
                 MsgBox("Insert K Winkler as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar1.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond1.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar1.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond1.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond1.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 1 come valore numerico")
             Else
                 MsgBox("Insert Multiplicator 1 as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar2.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond2.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar2.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond2.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond2.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 2 come valore numerico")
             Else
                 MsgBox("Insert Multiplicator 2 as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar3.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond3.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar3.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond3.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond3.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 3 come valore numerico")
             Else
                 MsgBox("Insert Multiplicator 3 as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar4.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond4.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar4.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond4.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond4.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 4 come valore numerico")
             Else
                 MsgBox("Insert Multiplicator 4 as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar5.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond5.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar5.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond5.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond5.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 5 come valore numerico")
             Else
                 MsgBox("Insert Multiplicator 5 as numeric value")
             End If
             SpiaControlloFallito = True
-        ElseIf START.PRINCIPALE.ComboBoxTRFCar6.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond6.Text) Then
+        ElseIf START.PRINCIPALE.ComboBoxTRFCar6.Text <> "" And START.PRINCIPALE.TextBoxMoltInterasFond6.Text <> "" And Not IsNumeric(START.PRINCIPALE.TextBoxMoltInterasFond6.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Moltiplicatore 6 come valore numerico")
             Else
