@@ -73,6 +73,8 @@ Partial Module CLC
 
             Vrs2 = MatriceElementiGlob(Asta, 30)
             BATM = MatriceElementiGlob(Asta, 14)
+            ' The Winkler constant of a foundation piece, as ClcStc reads it for the solve.
+            FattPer = MatriceElementiGlob(Asta, 29)
             For Vrs1 = 1 To UBound(Sezioni)
                 ' Sections and materials are matched by name; if none matches, the values from the
                 ' previous element remain in use.

@@ -338,6 +338,11 @@ FattoreTrovato:
                     MatriceElementiGlob(nEl, 28) = MatriceTRePIL(nz, 28)
                     MatriceElementiGlob(nEl, 29) = MatriceTRePIL(nz, 29)
                     MatriceElementiGlob(nEl, 30) = MatriceTRePIL(nz, 30)
+
+                    ' Assign the load multipliers (columns 31 to 36) that go with the loads of columns 17 to 22
+                    For j3 = 31 To 36
+                        MatriceElementiGlob(nEl, j3) = MatriceTRePIL(nz, j3)
+                    Next
                 Next nk2
             End If
         Next
