@@ -1192,7 +1192,8 @@ Module MtrRgdzVttCrch
 
 
         ' Fixed-fixed end loads. With seny <= 0 the axial weight goes to end i, and with seny >= 0
-        ' to end k. At seny = 0 both ends get only NTerAss, because the weight term is zero.
+        ' to end k. At seny = 0 the ends get only NTerAss, +NTerAss at i and -NTerAss at k, because
+        ' the weight term is zero.
         Dim i As Integer
         Dim Vtt(12) As Object
 
@@ -1215,9 +1216,9 @@ Module MtrRgdzVttCrch
         Vtt(6) = -(CarY - Peso * cosy * senx) * L ^ 2 / 12
 
         If (seny) >= (0) Then
-            Vtt(7) = -Peso * L * seny + NTerAss
+            Vtt(7) = -Peso * L * seny - NTerAss
         Else
-            Vtt(7) = NTerAss
+            Vtt(7) = -NTerAss
         End If
 
         Vtt(8) = (-CarY + Peso * cosy * senx) * L / 2
