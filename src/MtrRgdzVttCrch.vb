@@ -1005,9 +1005,9 @@ Module MtrRgdzVttCrch
 
         LocRgdz(1, 1) = e * Area / L
         LocRgdz(2, 2) = 12 * e * InerziaZ / L ^ 3
-        ' The soil adds 1/2*Base*L*Kw/2 = Base*L*Kw/4 at each end. With Base = 0.5, L = 4, Kw =
-        ' 20000 that adds 10000.
-        LocRgdz(3, 3) = 12 * e * InerziaY / L ^ 3 + 1 / 2 * Base * L * Kw / 2
+        ' The soil adds Base*L*Kw/2, the soil under half the piece, at each end. With Base = 0.5,
+        ' L = 4, Kw = 20000 that adds 20000.
+        LocRgdz(3, 3) = 12 * e * InerziaY / L ^ 3 + Base * L * Kw / 2
 
         ' The soil torsional term Kw*Base^3*L/3 with the same numbers is 20000*0.125*4/3, about
         ' 3333.
@@ -1028,7 +1028,7 @@ Module MtrRgdzVttCrch
         LocRgdz(9, 3) = -12 * e * InerziaY / L ^ 3
         LocRgdz(9, 5) = 6 * e * InerziaY / L ^ 2
 
-        LocRgdz(9, 9) = 12 * e * InerziaY / L ^ 3 + 1 / 2 * Base * L * Kw / 2
+        LocRgdz(9, 9) = 12 * e * InerziaY / L ^ 3 + Base * L * Kw / 2
 
         LocRgdz(10, 4) = -FattForm * g * InerziaX / L
         LocRgdz(10, 10) = FattForm * g * InerziaX / L + Kw * Base ^ 3 * L / 3
