@@ -255,6 +255,8 @@ Partial Module CLC
                 MatriceSollElemento(Sez, 2) = 0
                 MatriceSollElemento(Sez, 3) = Mx01 - Xi * (Mx01 + Mx01g) / Lf
                 MatriceSollElemento(Sez, 4) = mxs - Xi * (mxs + mxe) / Lf
+                ' Torsion and Mz (column 7 below) as on the unsegmented path, over the whole length.
+                MatriceSollElemento(Sez, 5) = -Ty01 - Xi * (-Ty01 - Ty01g) / Lf
                 x1 = 0
                 y1 = Tz01
                 x2 = Lf
@@ -304,6 +306,7 @@ Partial Module CLC
                 ' Column 6 stores the parabola with its sign reversed, so it starts at -Tz01 and
                 ' ends at Tz01g.
                 MatriceSollElemento(Sez, 6) = -(c1 * Xi ^ 2 + aa * Xi + b1)
+                MatriceSollElemento(Sez, 7) = -Mx01 * Xi + Xi ^ 2 / 2 * (Mx01 + Mx01g) / Lf + Tz0mid
 
             Next Sez
             Call DisegnaDgr(NumEl)
