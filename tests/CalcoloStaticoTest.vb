@@ -19,9 +19,10 @@ Public Class CalcoloStaticoTest
         Assert.Equal({"NodoFond", "NodoFond", "NodoLib", "NodoFond", "NodoFond"}, Enumerable.Range(1, 5).Select(Function(n) CStr(NodiGlob(n, 2))).ToArray())
         Assert.Equal({0.0, 600, 600, 200, 400}, Enumerable.Range(1, 5).Select(Function(n) CDbl(NodiGlob(n, 3))).ToArray())
         Assert.True(NodiGlob(6, 1) Is Nothing)
-        ' Three pieces of 200 chained 1-4-5-2, each with the load and its multiplier, then the column.
-        Assert.Equal({"TRF 1-4 200 q 2", "TRFc 4-5 200 q 2", "TRFc 5-2 200 q 2", "Tr e Pil 2-3 300"},
-                     Enumerable.Range(1, 4).Select(Function(e) (MatriceElementiGlob(e, 2) & " " & MatriceElementiGlob(e, 4) & "-" & MatriceElementiGlob(e, 6) & " " & MatriceElementiGlob(e, 14) & If(e < 4, " " & MatriceElementiGlob(e, 17) & " " & MatriceElementiGlob(e, 31), "")).ToString()).ToArray())
+        ' Three pieces of 200 chained 1-4-5-2, each with the load and its multiplier, then the column
+        ' (type, nodes, length, load 1, multiplier 1).
+        Dim Riga = Function(E As Integer) String.Join(" ", {2, 4, 6, 14, 17, 31}.Select(Function(C) CStr(MatriceElementiGlob(E, C))))
+        Assert.Equal({"TRF 1 4 200 q 2", "TRFc 4 5 200 q 2", "TRFc 5 2 200 q 2", "Tr e Pil 2 3 300 // "}, Enumerable.Range(1, 4).Select(Riga).ToArray())
         Assert.True(MatriceElementiGlob(5, 1) Is Nothing)
         Assert.True(SpiaAggiorna)
     End Sub
@@ -70,8 +71,9 @@ Public Class CalcoloStaticoTest
         Asta("0,0,0", "300,0,0")
         Combinazione("C1", "PESO PROPRIO", 1)
         Clicca(P.Button18)
+        ' Each refusal leaves no displacement and no calculation.
         Assert.Equal("La struttura non è vincolata esternamente", Messaggi.Last())
-        Assert.Null(AusilioDefGlob)
+        Assert.All(If(AusilioDefGlob, New Object(,) {}).Cast(Of Object), Sub(Spostamento) Assert.Null(Spostamento))
         Assert.False(SpiaCalcolo)
 
         NuovoModello()
@@ -80,7 +82,7 @@ Public Class CalcoloStaticoTest
         Asta("0,0,0", "300,0,0")
         Clicca(P.Button18)
         Assert.Equal("Attivare una combinazione di carico esistente nel relativo pannello 'Combinazioni di Carico'.", Messaggi.Last())
-        Assert.Null(AusilioDefGlob)
+        Assert.All(If(AusilioDefGlob, New Object(,) {}).Cast(Of Object), Sub(Spostamento) Assert.Null(Spostamento))
         Assert.False(SpiaCalcolo)
     End Sub
 

@@ -16,8 +16,8 @@ Public Class FondazioneTest
         Combinazione("C1", "PESO PROPRIO", 1, "q", 1)
         Clicca(P.Button18)
         Assert.Equal("Calcolo Statico effettuato", Messaggi.Last())
-        ' Soil pressure K·w on base 30 over the node spans (75, 150, 150, 150, 75 for nodes 1, 3,
-        ' 4, 5, 2) against (5·2 + 3.75 self weight)·600 = 8250.
+        ' Soil pressure K·w on base 30 over each node's span (75 at the end nodes 1 and 2, 150 at
+        ' the inner nodes 3 to 5), against the load (5·2 + 3.75 self weight)·600 = 8250.
         Dim Spans As Double() = {75, 75, 150, 150, 150}
         Dim Reazione As Double = Enumerable.Range(1, 5).Sum(Function(n) -5 * 30 * CDbl(AusilioDefGlob(6 * n - 3, 2)) * Spans(n - 1))
         Assert.Equal(8250, Reazione, 6)
