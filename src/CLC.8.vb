@@ -146,8 +146,8 @@ Partial Module CLC
                 btr1 = tr2.GetObject(bt1(Autodesk.AutoCAD.DatabaseServices.BlockTableRecord.ModelSpace),
                                              Autodesk.AutoCAD.DatabaseServices.OpenMode.ForWrite)
                 Dim ln As New Autodesk.AutoCAD.DatabaseServices.Line(pt1, pt2)
-                ln.ColorIndex = 3
                 ln.SetDatabaseDefaults()
+                ln.ColorIndex = 3
                 btr1.AppendEntity(ln)
                 tr2.AddNewlyCreatedDBObject(ln, True)
                 tr2.Commit()

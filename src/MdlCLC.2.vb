@@ -961,8 +961,8 @@ Partial Module MdlCLC
 
                     ' Create a line with start and end points
                     Dim acLine As Line = New Line(ps, acLineEx)
-                    acLine.ColorIndex = 3
                     acLine.SetDatabaseDefaults()
+                    acLine.ColorIndex = 3
 
                     ' Add the new object to the block table record and the transaction
                     btr.AppendEntity(acLine)

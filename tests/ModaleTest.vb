@@ -104,6 +104,7 @@ Public Class ModaleTest
         Assert.Equal(Linee(0).EndPoint.Y, Linee(1).StartPoint.Y, 9)
         Assert.Equal(3.0547, Linee(1).EndPoint.Y / Linee(1).StartPoint.Y, 3)
         Assert.Equal(0.0, Linee(1).EndPoint.X, 9)
+        Assert.All(Linee, Sub(l) Assert.Equal(3, l.ColorIndex))
         Clicca(P.Button43)
         Assert.Empty(AcadHost.Host.ModelSpace().Where(Function(e) e.Layer.StartsWith("SpostataModale")))
         Assert.False(HaLayer("SpostataModale1"))

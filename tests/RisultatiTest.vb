@@ -36,6 +36,7 @@ Public Class RisultatiTest
         Assert.Equal("(0,0,0)", Linea.StartPoint.ToString())
         Assert.Equal(300, Linea.EndPoint.X, 6)
         Assert.Equal(-1.365, Linea.EndPoint.Z, 6)
+        Assert.Equal(3, Linea.ColorIndex)
         Clicca(P.Button34)
         Assert.Empty(SulLayer("Spostata"))
     End Sub
