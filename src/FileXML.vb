@@ -531,8 +531,8 @@ ProssimaCombinazione:
         MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigRotYk")
         MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigRotZk")
         MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigAxialXk")
-        MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigShearZk")
         MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigShearYk")
+        MyDataSet.Tables("TbMatriceTRePil").Columns.Add("RigShearZk")
         MyDataSet.Tables("TbMatriceTRePil").Columns.Add("Vuoto24")
 
 
