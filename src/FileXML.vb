@@ -417,9 +417,11 @@ ProssimaCombinazione:
         For I = 1 To UBound(Nodi, 1)
             ' Only rows 1..UBound are cleared, and only columns 0..20. NodiGlob is cleared with
             ' the bounds of Nodi, so it must have at least as many rows as Nodi and at least 21
-            ' columns.
+            ' columns. Columns 3-5 of Nodi get back the 0.00105 that StartForm seeds, so a free
+            ' row does not match a point at the origin.
             For J = 0 To 20
                 CmplStr.Nodi(I, J) = Nothing
+                If J = 3 Or J = 4 Or J = 5 Then CmplStr.Nodi(I, J) = 0.00105
                 CmplStr.NodiGlob(I, J) = Nothing
             Next 'J
         Next 'i
