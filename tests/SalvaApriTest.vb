@@ -5,11 +5,16 @@ Imports System.Reflection
 Imports System.Xml.Linq
 
 Public Class SalvaApriTest
+    Implements IDisposable
 
     Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), "structura-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Cartella)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Cartella, True)
     End Sub
 
     <Fact>
@@ -177,9 +182,12 @@ Public Class SalvaApriTest
 
     ''' <summary>
     ''' Answers the next file dialog as a user does: types the name in its file name box and
-    ''' presses its Save/Open button, or presses Cancel.
+    ''' presses its Save/Open button, or presses Cancel. The dialog opens in the test's folder, as
+    ''' if the user had gone there (Mono's dialog otherwise starts in the last folder it used).
     ''' </summary>
     Private Sub RispondiAlDialogo(Nome As String)
+        P.SaveFileDialog1.InitialDirectory = Cartella
+        P.OpenFileDialog1.InitialDirectory = Cartella
         Dim Privato As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Dim Orologio As New Timer With {.Interval = 20}
         AddHandler Orologio.Tick,
