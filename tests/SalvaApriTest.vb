@@ -7,21 +7,26 @@ Imports System.Xml.Linq
 Public Class SalvaApriTest
     Implements IDisposable
 
-    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), "structura-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Cartella)
-    End Sub
+    ' One lasting folder (Mono's file dialog remembers the last one used), with names of this test only.
+    Private ReadOnly Cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "structura-test")).FullName
+    Private ReadOnly Prefisso As String = Guid.NewGuid().ToString("N")
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Cartella, True)
+        For Each Nome As String In Directory.GetFiles(Cartella, Prefisso & "*")
+            File.Delete(Nome)
+        Next
     End Sub
+
+    ''' <summary>The full name of a file of this test.</summary>
+    Private Function Temp(Nome As String) As String
+        Return Path.Combine(Cartella, Prefisso & "-" & Nome)
+    End Function
 
     <Fact>
     Public Sub SalvaDopoAggiornaScriveIlModello()
         ModelloColonna()
         Clicca(P.Button17)
-        Dim Nome As String = Path.Combine(Cartella, "colonna.xml")
+        Dim Nome As String = Temp("colonna.xml")
         Salva(Nome)
         Assert.Empty(Messaggi)
         Dim Xml As XElement = XElement.Load(Nome)
@@ -37,14 +42,14 @@ Public Class SalvaApriTest
     Public Sub SalvaAnnullatoONonAggiornatoNonScriveNulla()
         ModelloColonna()
         Salva(Nothing)
-        Dim Nome As String = Path.Combine(Cartella, "mai.xml")
+        Dim Nome As String = Temp("mai.xml")
         Salva(Nome)
         Clicca(P.Button17)
         Nodo("400,0,300")
         Asta("0,0,300", "400,0,300")
         Salva(Nome)
         Assert.Equal({"Struttura non salvata", " aggiornare la Struttura da salvare.", " aggiornare la Struttura da salvare."}, Messaggi.ToArray())
-        Assert.Empty(Directory.GetFiles(Cartella))
+        Assert.False(File.Exists(Nome))
     End Sub
 
     <Fact>
@@ -55,7 +60,7 @@ Public Class SalvaApriTest
         Asta("0,0,300", "0,0,0")
         Combinazione("C1", "PESO PROPRIO", 1)
         Clicca(P.Button17)
-        Dim Nome As String = Path.Combine(Cartella, "capovolto.xml")
+        Dim Nome As String = Temp("capovolto.xml")
         Salva(Nome)
         Assert.Contains("ridisegnati", Assert.Single(Messaggi))
         Assert.Equal("1|2|/|300", Riga(XElement.Load(Nome), "TbMatriceTRePil", 1, "Indice_i", "Indice_k", "Zi", "Zk"))
@@ -77,7 +82,7 @@ Public Class SalvaApriTest
         Asta("0,0,300", "400,0,300", "Rett 30x50", "Legno")
         Dim Prima(,) As Object = CType(STRUCTURA.CmplStr.MatriceTRePIL.Clone(), Object(,))
         Clicca(P.Button17)
-        Dim Primo As String = Path.Combine(Cartella, "primo.xml")
+        Dim Primo As String = Temp("primo.xml")
         Salva(Primo)
 
         NuovoModello()
@@ -99,7 +104,7 @@ Public Class SalvaApriTest
         Assert.Equal({"C1"}, P.ComboBoxCalcCombcar.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
 
         ' An opened model is saved only after a new update, and then gives back the same file.
-        Dim Secondo As String = Path.Combine(Cartella, "secondo.xml")
+        Dim Secondo As String = Temp("secondo.xml")
         Messaggi.Clear()
         Salva(Secondo)
         Assert.Equal(" aggiornare la Struttura da salvare.", Assert.Single(Messaggi))
@@ -113,7 +118,7 @@ Public Class SalvaApriTest
     Public Sub ApriAnnullatoORifiutatoLasciaIlModello()
         ModelloColonna()
         Clicca(P.Button17)
-        Dim Nome As String = Path.Combine(Cartella, "colonna.xml")
+        Dim Nome As String = Temp("colonna.xml")
         Salva(Nome)
         Nodo("400,0,300")
         Asta("0,0,300", "400,0,300")
@@ -132,7 +137,7 @@ Public Class SalvaApriTest
         Nodo("400,0,300", True)
         Asta("0,0,300", "400,0,300")
         Clicca(P.Button17)
-        Dim Nome As String = Path.Combine(Cartella, "trave.xml")
+        Dim Nome As String = Temp("trave.xml")
         Salva(Nome)
         NuovoModello()
         Apri(Nome)
