@@ -26,12 +26,12 @@ Public Module Aiuto
     End Sub
 
     ''' <summary>
-    ''' Begins behind the licence prompt of StructuraFORM, on a new drawing and an empty model:
-    ''' what the command runs after a Yes, without showing the window.
+    ''' Begins behind the licence prompt of StructuraFORM, on a new drawing, an empty model and a
+    ''' new window: what the command runs after a Yes, without showing the window.
     ''' </summary>
     Public Sub NuovoModello()
         NuovoDisegno()
-        For Each Modulo As Type In {GetType(STRUCTURA.CmplStr), GetType(STRUCTURA.CLC), GetType(STRUCTURA.MdlCLC)}
+        For Each Modulo As Type In {GetType(STRUCTURA.START), GetType(STRUCTURA.CmplStr), GetType(STRUCTURA.CLC), GetType(STRUCTURA.MdlCLC)}
             For Each Campo As FieldInfo In Modulo.GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
                 If Campo.IsLiteral OrElse Campo.IsInitOnly Then Continue For
                 Dim Valore As Object = Campo.GetValue(Nothing)
@@ -42,7 +42,10 @@ Public Module Aiuto
                 End If
             Next
         Next
-        If Not STRUCTURA.CmplStr.SpiaInizializzaControlli Then STRUCTURA.START.InizializzaControllieVariabiliForm()
+        ' A new window, as at the program's start: nothing a test set in the old one carries over.
+        STRUCTURA.START.PRINCIPALE.Dispose()
+        STRUCTURA.START.PRINCIPALE = New STRUCTURA.LordaRio.Form1()
+        STRUCTURA.START.InizializzaControllieVariabiliForm()
         STRUCTURA.START.StartForm()
         Messaggi.Clear()
         Risposte.Clear()

@@ -24,7 +24,7 @@ Public Class FinestraTest
                                     Visto.AddRange(P.ComboBoxMatPres.Items.Cast(Of Object).Select(Function(o) CStr(o)))
                                     Visto.AddRange(P.ComboBoxSezPres.Items.Cast(Of Object).Select(Function(o) CStr(o)))
                                     Visto.Add(CStr(P.ComboBoxProfiliIPEHE.Items.Count > 100))
-                                    P.Close()
+                                    P.Hide()
                                 End Sub
         Chiudi.Start()
         Application.ShowModalDialog(P)

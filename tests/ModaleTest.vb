@@ -71,6 +71,7 @@ Public Class ModaleTest
         Nodo("0,0,0", True)
         Nodo("0,0,300")
         Asta("0,0,0", "0,0,300")
+        P.TextBoxNumSpostModal.Text = "4"
         Clicca(P.Button45)
         Assert.Equal("Attivare una combinazione di carico esistente nel relativo pannello 'Combinazioni di Carico'.", Messaggi.Last())
         Combinazione("Sisma", "Distr 200 kg/mq", 1)

@@ -72,7 +72,7 @@ Public Class Struttura3DTest
                                   Clic.Stop()
                                   Clicca(P.Button21)
                                   Visibile.Add(P.Visible)
-                                  If P.Visible Then P.Close()
+                                  If P.Visible Then P.Hide()
                               End Sub
         Clic.Start()
         Application.ShowModalDialog(P)

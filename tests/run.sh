@@ -7,4 +7,4 @@ dotnet build tests/STRUCTURA.Tests.vbproj -nologo -v q
 RUNNER="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then XVFB="xvfb-run -a"; else XVFB=""; fi
-$XVFB mono "$RUNNER" tests/bin/Debug/net48/STRUCTURA.Tests.dll -parallel none -noshadow "$@"
+timeout 1800 $XVFB mono "$RUNNER" tests/bin/Debug/net48/STRUCTURA.Tests.dll -parallel none -noshadow "$@"
