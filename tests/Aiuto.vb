@@ -116,7 +116,7 @@ Public Module Aiuto
         Return Maniglia
     End Function
 
-    ''' <summary>Saves a load combination of (load, factor) pairs and makes it the active one.</summary>
+    ''' <summary>Saves a load combination of (load, factor) pairs, the first in the fixed slot "PESO PROPRIO", and makes it the active one.</summary>
     Public Sub Combinazione(Nome As String, ParamArray CarichiEFattori() As Object)
         P.TextBoxNomeCombCar.Text = Nome
         For k As Integer = 0 To CarichiEFattori.Length \ 2 - 1

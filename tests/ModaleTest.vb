@@ -24,7 +24,7 @@ Public Class ModaleTest
         Nodo("0,0,600")
         Asta("0,0,0", "0,0,300")
         Asta("0,0,300", "0,0,600")
-        Combinazione("Sisma", "Distr 200 kg/mq", 1)
+        Combinazione("Sisma", "PESO PROPRIO", 1)
         P.TextBoxNumSpostModal.Text = "4"
         Clicca(P.Button45)
     End Sub
@@ -58,7 +58,7 @@ Public Class ModaleTest
         Nodo("600,0,0")
         Asta("600,0,0", "300,0,0")
         Asta("300,0,0", "0,0,0")
-        Combinazione("Sisma", "Distr 200 kg/mq", 1)
+        Combinazione("Sisma", "PESO PROPRIO", 1)
         P.TextBoxNumSpostModal.Text = "4"
         Clicca(P.Button45)
         Assert.Equal(1.0E-18, CDbl(STRUCTURA.MdlCLC.MassGlob(1, 1)))
@@ -74,7 +74,7 @@ Public Class ModaleTest
         P.TextBoxNumSpostModal.Text = "4"
         Clicca(P.Button45)
         Assert.Equal("Attivare una combinazione di carico esistente nel relativo pannello 'Combinazioni di Carico'.", Messaggi.Last())
-        Combinazione("Sisma", "Distr 200 kg/mq", 1)
+        Combinazione("Sisma", "PESO PROPRIO", 1)
         Clicca(P.Button45)
         Assert.Equal("Non è possibile eseguire Analisi Modale per un solo elemento", Messaggi.Last())
         Nodo("0,0,600")
