@@ -428,14 +428,11 @@ Namespace Autodesk.AutoCAD.DatabaseServices
         End Function
     End Class
 
-    Public Class PolylineVertex3d
+    ''' <summary>Stand-in only: what a point and a polyline vertex share, one position.</summary>
+    Public MustInherit Class PositionedEntity
         Inherits Entity
 
         Private _position As Geometry.Point3d
-
-        Public Sub New(point As Geometry.Point3d)
-            _position = point
-        End Sub
 
         Public Property Position As Geometry.Point3d
             Get
@@ -457,6 +454,14 @@ Namespace Autodesk.AutoCAD.DatabaseServices
         Friend Overrides Function Details() As String
             Return "at " & _position.ToString()
         End Function
+    End Class
+
+    Public Class PolylineVertex3d
+        Inherits PositionedEntity
+
+        Public Sub New(point As Geometry.Point3d)
+            Position = point
+        End Sub
     End Class
 
     Public Class Polyline3d
@@ -525,37 +530,14 @@ Namespace Autodesk.AutoCAD.DatabaseServices
     End Class
 
     Public Class DBPoint
-        Inherits Entity
-
-        Private _position As Geometry.Point3d
+        Inherits PositionedEntity
 
         Public Sub New()
         End Sub
 
         Public Sub New(position As Geometry.Point3d)
-            _position = position
+            Me.Position = position
         End Sub
-
-        Public Property Position As Geometry.Point3d
-            Get
-                Return _position
-            End Get
-            Set(value As Geometry.Point3d)
-                _position = value
-            End Set
-        End Property
-
-        Public Overrides Sub TransformBy(transform As Geometry.Matrix3d)
-            _position = _position.TransformBy(transform)
-        End Sub
-
-        Friend Overrides Function Points() As Geometry.Point3d()
-            Return {_position}
-        End Function
-
-        Friend Overrides Function Details() As String
-            Return "at " & _position.ToString()
-        End Function
     End Class
 
     Public Class DBText
