@@ -22,6 +22,9 @@ Partial Module CLC
                         Combinazioni(w - 1, x) = Combinazioni(w, x)
                     Next
                 Next
+                For x = 1 To 22                     'svuoto l'ultima riga
+                    Combinazioni(UBound(Combinazioni), x) = Nothing
+                Next
                 ' Only the first combination with this name is removed.
                 Exit For
             End If
