@@ -536,6 +536,14 @@ Partial Module CLC
                 b(i) = b(i) - mult * b(k)
             Next i
         Next k
+        If Abs(a(varC, varC)) < 1.0E-300 Then
+            If PRINCIPALE.RadioButton1.Checked = True Then
+                MsgBox("La struttura è labile")
+            Else
+                MsgBox("The structure is unstable")
+            End If
+            Exit Sub
+        End If
         ' Back substitution on the upper-triangular system.
         x(varC) = b(varC) / a(varC, varC)
         For i = varC - 1 To 1 Step -1
