@@ -292,8 +292,9 @@ Partial Module CLC
                 End If
 667:
                 ' The parabola passes through (0, Tz01), (Lf, -Tz01g) and (Conci, ybi), where ybi
-                ' is minus the larger of b and b2. Its shared denominator is zero when Conci
-                ' equals 0 or Lf, that is when mxs or mxe is 0.
+                ' is minus the larger of b and b2. When Conci equals 0 or Lf, that is when mxs or mxe
+                ' is 0, the shared denominator is zero and the straight line between the ends is
+                ' drawn instead.
                 If b > b2 Then ybi = -b Else ybi = -b2
 
                 'fi (x) = c0 + c1x + c2x²
@@ -302,6 +303,11 @@ Partial Module CLC
                 ' e.g. points (0,5), (2,9), (1,6) give c1 = 1, aa = 0, b1 = 5.
                 aa = -(x1 ^ 2 * (y2 - ybi) + x2 ^ 2 * (ybi - y1) + x2c ^ 2 * (y1 - y2)) / ((x2 - x1) * (x2c - x1) * (x2c - x2))
                 b1 = -(x1 ^ 2 * (x2 * ybi - x2c * y2) + x1 * (x2c ^ 2 * y2 - x2 ^ 2 * ybi) + x2 * x2c * y1 * (x2 - x2c)) / ((x2 - x1) * (x2c - x1) * (x2c - x2))
+                If x2c = x1 Or x2c = x2 Then
+                    c1 = 0
+                    aa = (y2 - y1) / (x2 - x1)
+                    b1 = y1
+                End If
 
                 ' Column 6 stores the parabola with its sign reversed, so it starts at -Tz01 and
                 ' ends at Tz01g.
