@@ -565,8 +565,6 @@ Partial Module CLC
                     transT.AddNewlyCreatedDBObject(vtx3d, True)
                 Next
 
-                transT.Commit()
-
                 Dim Noe As String
                 Noe = "0"
 
@@ -574,6 +572,8 @@ Partial Module CLC
                 ' layer 0, which every drawing has. The layer that was current before the call is
                 ' not restored.
                 acCurDb.Clayer = Lt(Noe)
+
+                transT.Commit()
 
             End Using
 
