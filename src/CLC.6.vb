@@ -258,13 +258,13 @@ BypassSpostValontario:
                     ScalaXY = 100
                     PRINCIPALE.TextBoxScalaDeformXY.Text = 100
                 Else
-                    ScalaXY = PRINCIPALE.TextBoxScalaDeformXY.Text
+                    ScalaXY = Val(PRINCIPALE.TextBoxScalaDeformXY.Text)
                 End If
                 If PRINCIPALE.TextBoxScalaDeformZ.Text = "" Then
                     ScalaZ = 100
                     PRINCIPALE.TextBoxScalaDeformZ.Text = 100
                 Else
-                    ScalaZ = PRINCIPALE.TextBoxScalaDeformZ.Text
+                    ScalaZ = Val(PRINCIPALE.TextBoxScalaDeformZ.Text)
                 End If
                 ' definizione della scala
                 Lelem = MatriceElementiGlob(j, 30)
