@@ -351,10 +351,10 @@ Partial Friend Module CLC
 
             Next ' nodi successivi
 
-            acTrans.Commit()
             ' After drawing, the current layer goes back to "0", which every drawing has.
             sLayerName = "0"
             acCurDb.Clayer = acLyrTbl(sLayerName)
+            acTrans.Commit()
         End Using
 
     End Sub
