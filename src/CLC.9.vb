@@ -708,16 +708,16 @@ Partial Module CLC
         ' Each factor is rounded to two decimals. Math.Round sends halves to the even digit: 1.375
         ' becomes 1.38 and 1.125 becomes 1.12. A MoltC left at 0 because its text was empty is
         ' never stored, since its load slot is empty and gets "/" instead.
-        If START.PRINCIPALE.TextBoxMoltCombCar1.Text <> "" Then MoltC1 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar1.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar2.Text <> "" Then MoltC2 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar2.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar3.Text <> "" Then MoltC3 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar3.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar4.Text <> "" Then MoltC4 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar4.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar5.Text <> "" Then MoltC5 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar5.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar6.Text <> "" Then MoltC6 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar6.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar7.Text <> "" Then MoltC7 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar7.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar8.Text <> "" Then MoltC8 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar8.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar9.Text <> "" Then MoltC9 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar9.Text), 2)
-        If START.PRINCIPALE.TextBoxMoltCombCar10.Text <> "" Then MoltC10 = Math.Round(CDbl(START.PRINCIPALE.TextBoxMoltCombCar10.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar1.Text <> "" Then MoltC1 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar1.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar2.Text <> "" Then MoltC2 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar2.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar3.Text <> "" Then MoltC3 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar3.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar4.Text <> "" Then MoltC4 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar4.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar5.Text <> "" Then MoltC5 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar5.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar6.Text <> "" Then MoltC6 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar6.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar7.Text <> "" Then MoltC7 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar7.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar8.Text <> "" Then MoltC8 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar8.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar9.Text <> "" Then MoltC9 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar9.Text), 2)
+        If START.PRINCIPALE.TextBoxMoltCombCar10.Text <> "" Then MoltC10 = Math.Round(Val(START.PRINCIPALE.TextBoxMoltCombCar10.Text), 2)
 
 
         ' Names are compared with the exact text in column 2, scanning every row from 1. The first
@@ -835,6 +835,14 @@ Partial Module CLC
                 Exit For
             End If
         Next i
+        If num = 0 Then
+            If START.PRINCIPALE.RadioButton1.Checked = True Then
+                MsgBox("Numero massimo di combinazioni raggiunto." & Chr(13) & Chr(10) & "La combinazione non è stata creata.")
+            Else
+                MsgBox("Maximum number of load cases reached." & Chr(13) & Chr(10) & "Load case is not create.")
+            End If
+            Exit Sub
+        End If
         ' Same column layout as the redefinition branch. Keep both branches in step when changing
         ' it.
         Combinazioni(num, 1) = "Combinazione"

@@ -1,5 +1,7 @@
 ' Load combinations (Calcolo tab): Button64 (NvCombCar), ComboBoxCombCar, Button63 (ElmnCombCar),
 ' ComboBoxCalcCombcar, ButtonViewComboLoads and Button46.
+Imports System.Globalization
+Imports System.Threading
 Imports AcadHost
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
@@ -41,6 +43,17 @@ Public Class CombinazioniTest
         Assert.Null(Combinazioni(2, 2))
         Assert.Equal({"SLU"}, P.ComboBoxCombCar.Items.Cast(Of Object).ToArray())
         Assert.Equal({"SLU"}, P.ComboBoxCalcCombcar.Items.Cast(Of Object).ToArray())
+
+        ' Italian regional settings take the point for a thousands separator; the factor stays 1.35.
+        Dim Cultura As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Try
+            Scheda("SLE", 2, "F", "1.35")
+            Clicca(P.Button64)
+        Finally
+            Thread.CurrentThread.CurrentCulture = Cultura
+        End Try
+        Assert.Equal(1.35, Combinazioni(2, 6))
     End Sub
 
     <Fact>
