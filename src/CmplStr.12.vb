@@ -35,7 +35,8 @@ Partial Module CmplStr
             If MatriceTRePIL(NuovoIncr, 1) = Nothing Then Exit For ' cerco la prima casella libera e mi fermo
         Next NuovoIncr
 
-        ' The scan includes row NuovoIncr itself, the first empty row.
+        ' The scan includes row NuovoIncr itself, the first empty row, and stops at the last row.
+        If NuovoIncr > p2 Then NuovoIncr = p2
         For i = 1 To NuovoIncr
             'si guarda se il materiale da eliminare è presente nella tabella dei pilastri
             '----MatriceTRePIL(i, 16) --- nome materiale come da dialogo
@@ -196,6 +197,11 @@ Partial Module CmplStr
                 End If
             End If
         Next i2
+
+        If i1 > v2 Then
+            MsgBox("Tabella dei carichi piena.")
+            Exit Sub
+        End If
 
         ' On a new row with no direction or category checked, column 1 stays empty, so the next
         ' first-free scan lands on this row again.
@@ -410,9 +416,8 @@ Partial Module CmplStr
             Exit Sub
         End If
 
-        ' Only rows up to and including the first free row i1 are compared. The distributed and
-        ' soil routines scan the whole table instead.
-        For i2 = v1 To i1
+        ' The whole table is compared, as in the distributed and soil routines.
+        For i2 = v1 To v2
             '----Carichi(i2, 2)    --- nome  carico come inserito in tabella
             '----PRINCIPALE.TextBoxNomeCarCon.Text    ---nome del carico da inserire
             If Carichi(i2, 2) = START.PRINCIPALE.TextBoxNomeCarCon.Text Then
@@ -469,6 +474,11 @@ Partial Module CmplStr
                 End If
             End If
         Next i2
+
+        If i1 > v2 Then
+            MsgBox("Tabella dei carichi piena.")
+            Exit Sub
+        End If
 
         If START.PRINCIPALE.OptionButtonCarConX.Checked = True Then
             If START.PRINCIPALE.OptionButtonCarConPer.Checked = True Then Carichi(i1, 1) = "CarConXPer"
