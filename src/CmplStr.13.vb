@@ -218,10 +218,10 @@ Partial Module CmplStr
                 xScelto = Math.Round(line.Position(0), 2)
                 yScelto = Math.Round(line.Position(1), 2)
                 zScelto = Math.Round(line.Position(2), 2)
-                ' Rows appended earlier in this loop fall inside 1..j. A point repeated in the
+                ' Rows appended earlier in this loop fall inside 1..j - 1. A point repeated in the
                 ' selection therefore redefines the node just added instead of creating a second
                 ' one.
-                For k = 1 To j
+                For k = 1 To j - 1
                     If Nodi(k, 3) = xScelto And Nodi(k, 4) = yScelto And Nodi(k, 5) = zScelto Then
                         ' A redefinition rewrites type, restraints and loads. Id and coordinates
                         ' stay as they were.
