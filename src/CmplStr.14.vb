@@ -95,9 +95,9 @@ Partial Module CmplStr
                     Next
                     ' Se non ho un matchatura delle coordinate significa che ho un nodo non connesso alla struttura da eliminare da Matrice
                     Dim m As Integer
-                    ' The loop runs through row k, the first empty row. If no row matches, m ends
-                    ' at k + 1, which the test at Messaggi uses.
-                    For m = 1 To k ' Il primo If controlla se le coordinate di un nodo disegnato rispondono ad un punto nella matrice NODI o no
+                    ' The loop runs through row k - 1, the last used row. If no row matches, m ends
+                    ' at k, which the test at Messaggi uses.
+                    For m = 1 To k - 1 ' Il primo If controlla se le coordinate di un nodo disegnato rispondono ad un punto nella matrice NODI o no
                         If Nodi(m, 3) = VECTO And Nodi(m, 4) = VECTO1 And Nodi(m, 5) = VECTO2 Then
                             SpiaAggiorna = False ' Metto la spia False in modo da non rieseguire il ciclo di creazione dei nodi da matrice NODI
                             Dim oAcBTabe1 As BlockTable
@@ -107,19 +107,24 @@ Partial Module CmplStr
                             oAcBTabeR1 = oTrnstn.GetObject(oAcBTabe1(BlockTableRecord.ModelSpace), OpenMode.ForWrite)
                             oEn.Erase(True)
                             ' Every row after m moves up one place, and all 30 columns are copied.
-                            ' The empty row k is copied into k - 1, which blanks the old last row.
-                            ' Example: with k = 5 and m = 2, rows 3, 4 and 5 move to 2, 3 and 4.
-                            For j = m + 1 To k
-                                Dim p As Integer
+                            ' The old last row k - 1 is then blanked as StartForm leaves a free row,
+                            ' with 0.00105 in columns 3 to 5.
+                            ' Example: with k = 5 and m = 2, rows 3 and 4 move to 2 and 3, and row 4 is blanked.
+                            Dim p As Integer
+                            For j = m + 1 To k - 1
                                 For p = 1 To 30
                                     Nodi(j - 1, p) = Nodi(j, p)
                                 Next
+                            Next
+                            For p = 1 To 30
+                                Nodi(k - 1, p) = Nothing
+                                If p = 3 Or p = 4 Or p = 5 Then Nodi(k - 1, p) = 0.00105
                             Next
                             GoTo Messaggi ' Esce completamente dai cicli "for" 
                         End If
                     Next
 Messaggi:
-                    If m = (k + 1) Then  ' Caso in cui un nodo selezionato non sia un nodo di struttura
+                    If m = k Then  ' Caso in cui un nodo selezionato non sia un nodo di struttura
                         If AltroNodo = True Then
                             GoTo OkCont
                         End If
