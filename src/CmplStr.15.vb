@@ -30,7 +30,7 @@ Partial Module CmplStr
             If Nodi(nx, 1) = Nothing Then Exit For
         Next
 
-        If nx = UBound(Nodi) + 1 Or MatriceTRePIL(1, 1) = Nothing Then
+        If nx = 1 Or MatriceTRePIL(1, 1) = Nothing Then
             MsgBox("Nessuna struttura da aggiornare")
             Exit Sub
         End If
@@ -66,7 +66,7 @@ Partial Module CmplStr
         'Liberiamo la Matrice dei nodi dai carichi agli stessi direttamente applicati e ricominciamo da zero ad assegnarli
         'dalla matrice "Carichi"
 
-        For nz = 1 To nx
+        For nz = 1 To nx - 1
             ' Load columns are cleared before accumulating, so running the update again does not
             ' add the same loads twice.
             Nodi(nz, 12) = 0
@@ -130,7 +130,7 @@ FattoreTrovato:
 
         'Compone la matrice Globale dei NODI TRAVI E VERTICI
 
-        For nz = 1 To nx
+        For nz = 1 To nx - 1
             For nk = 1 To 30
                 ' Nodi must be at least 30 columns wide for this copy.
                 NodiGlob(nz, nk) = Nodi(nz, nk)
@@ -161,17 +161,17 @@ FattoreTrovato:
             Ximax3 = MatriceTRePIL(nz, 13)
 
 
-            For nd = 1 To nx
-                ' If no node matches an end, nd or nz2 ends at nx + 1 and the routine stops.
+            For nd = 1 To nx - 1
+                ' If no node matches an end, nd or nz2 ends at nx and the routine stops.
                 ' Elements before this one have already received their node numbers.
                 If Nodi(nd, 3) = Ximin1 And Nodi(nd, 4) = Ximin2 And Nodi(nd, 5) = Ximin3 Then Exit For
             Next
 
-            For nz2 = 1 To nx
+            For nz2 = 1 To nx - 1
                 If Nodi(nz2, 3) = Ximax1 And Nodi(nz2, 4) = Ximax2 And Nodi(nz2, 5) = Ximax3 Then Exit For
             Next
 
-            If nd = nx + 1 Or nz2 = nx + 1 Then
+            If nd = nx Or nz2 = nx Then
                 MsgBox("L'elemento di coordinate:" & vbCrLf & "Xi=" & Ximin1 & ", Yi=" & Ximin2 _
                 & ", Zi=" & Ximin3 & vbCrLf & "Xk=" & Ximax1 & ", Yk=" & Ximax2 & ", Zk= " & Ximax3 _
                 & vbCrLf & " non ha nodi agli estremi.La struttura non è stata aggiornata.")
@@ -242,7 +242,7 @@ FattoreTrovato:
                 Next nk2
 
                 ' Update Nnodi to the node after the last one created
-                Nnodi = J2 + 1
+                Nnodi = Nnodi + Max(NdsPil - 1, 0)
 
                 ' Clear the ID field of the next node of NodiGlob
                 NodiGlob(Nnodi, 1) = Nothing
