@@ -35,9 +35,9 @@ Partial Module CmplStr
         START.PRINCIPALE.ComboBoxTRFCar4.Items.Clear()
         START.PRINCIPALE.ComboBoxTRFCar5.Items.Clear()
         START.PRINCIPALE.ComboBoxTRFCar6.Items.Clear()
-        ' Runs up to and including row i, but the empty code on that row matches no prefix, so
-        ' nothing is added from it.
-        For j = 1 To i
+        ' Runs up to row i - 1, the last filled row; row i, when it exists, is empty, so
+        ' nothing would be added from it.
+        For j = 1 To i - 1
             ' Only codes starting with these four 7-character prefixes count as distributed loads;
             ' other load types never reach these lists.
             If Left(Carichi(j, 1), 7) = "CarXDis" Or Left(Carichi(j, 1), 7) = "CarYDis" Or Left(Carichi(j, 1), 7) = "CarZDis" Or Left(Carichi(j, 1), 7) = "CarXTer" Then
@@ -63,7 +63,7 @@ Partial Module CmplStr
         START.PRINCIPALE.ComboBoxNodiCarico4.Items.Clear()
         START.PRINCIPALE.ComboBoxNodiCarico5.Items.Clear()
         START.PRINCIPALE.ComboBoxNodiCarico6.Items.Clear()
-        For j = 1 To i
+        For j = 1 To i - 1
             ' Concentrated forces and moments share these lists; a code matching neither prefix
             ' set appears only in the combination lists.
             If Left(Carichi(j, 1), 6) = "CarCon" Or Left(Carichi(j, 1), 6) = "CarMom" Then
