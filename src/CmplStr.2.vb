@@ -177,15 +177,15 @@ Partial Module CmplStr
                 XK1 = Math.Round(mLine.EndPoint(0), 2)
                 YK1 = Math.Round(mLine.EndPoint(1), 2)
                 ZK1 = Math.Round(mLine.EndPoint(2), 2)
-                For Gj = 1 To J
+                For Gj = 1 To J - 1
                     If Nodi(Gj, 3) = XI1 And Nodi(Gj, 4) = YI1 And Nodi(Gj, 5) = ZI1 Then Exit For
                 Next Gj
-                For Fi = 1 To J
+                For Fi = 1 To J - 1
                     If Nodi(Fi, 3) = XK1 And Nodi(Fi, 4) = YK1 And Nodi(Fi, 5) = ZK1 Then Exit For
                 Next Fi
                 ' A line without nodes at its ends is only reported here. The second pass skips it
                 ' because its node search fails there too.
-                If Gj = J + 1 Or Fi = J + 1 Then
+                If Gj = J Or Fi = J Then
                     If START.PRINCIPALE.RadioButton1.Checked = True Then
                         MsgBox("L'elemento di coordinate:" & vbCrLf & _
                                 "Xi=" & XI1 & ", Yi=" & YI1 & ", Zi=" & ZI1 & vbCrLf & _
