@@ -49,8 +49,9 @@ Partial Module Funzionalità
             ' redraws the labels instead of stacking duplicates.
             For Each acObjId As ObjectId In acBlkTblRec
                 Try
-                    Dim acEntDel As Entity = acTrans1.GetObject(acObjId, OpenMode.ForWrite)
+                    Dim acEntDel As Entity = acTrans1.GetObject(acObjId, OpenMode.ForRead)
                     If acEntDel.Layer = "Numero Aste" Then
+                        acEntDel.UpgradeOpen()
                         acEntDel.Erase()
                     End If
                 Catch
@@ -123,9 +124,9 @@ Partial Module Funzionalità
                 ' Y direction.
                 acText.Normal = New Autodesk.AutoCAD.Geometry.Vector3d(0, -1, 0)
                 acText.Position = New Autodesk.AutoCAD.Geometry.Point3d(med(0), med(1), med(2))
-                ' The box text is converted to Double implicitly. The checks at the top are what
-                ' keep this conversion from failing.
-                acText.Height = START.PRINCIPALE.TextBoxScalaElement.Text
+                ' The box text is read with Val, which always takes the point as the decimal
+                ' separator. The checks at the top make sure the text is a number.
+                acText.Height = Val(START.PRINCIPALE.TextBoxScalaElement.Text)
                 acText.TextString = TestoAsta
                 acBlkTblRec.AppendEntity(acText)
 
