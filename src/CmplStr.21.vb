@@ -580,13 +580,13 @@ Avanti5:
                     Next  'i3
                 Next 'j
 
-                ' Commit the changes and dispose of the transaction
-                acTrans.Commit()
-
                 ' The current layer is set back to 0 so that later drawing does not land on the
                 ' load layer, which this module erases wholesale.
                 layerName = "0"        ' torno al layer 0 perchè se rimango su di un layer
                 acCurDb.Clayer = acLayerTbl.Item(layerName) ' generato mi succede un casino
+
+                ' Commit the changes and dispose of the transaction
+                acTrans.Commit()
             End Using
 
             '-------------------------------------------------------------------
