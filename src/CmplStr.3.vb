@@ -138,7 +138,7 @@ Partial Module CmplStr
             For Each ObjID In ID
                 ' The third argument lets erased entities be opened too, so they are read like any
                 ' other line.
-                Dim ent As Entity = CType(tm.GetObject(ObjID, OpenMode.ForWrite, True), Entity)
+                Dim ent As Entity = CType(tm.GetObject(ObjID, OpenMode.ForRead, True), Entity)
                 If TypeOf ent Is Line Then
                 Else
                     If msg12 = False Then
@@ -163,18 +163,18 @@ Partial Module CmplStr
                 Dim zk As Double = Round(CDbl((Ln.EndPoint).Coordinate(2)), 2)
 
                 'CONRTOLLO CHE GLI ESTREMI DELLA LINEA ABBIAno NODI ASSEGNATI
-                For z1 = 1 To j
+                For z1 = 1 To j - 1
                     If Nodi(z1, 3) = xi And Nodi(z1, 4) = yi And Nodi(z1, 5) = zi Then GoTo NodoV1
                 Next
 NodoV1:
-                For z2 = 1 To j
+                For z2 = 1 To j - 1
                     If Nodi(z2, 3) = xk And Nodi(z2, 4) = yk And Nodi(z2, 5) = zk Then GoTo NodoV2
                 Next
 
 NodoV2:
                 ' A line with either end off a node is reported and skipped; the other lines still
                 ' go on.
-                If z1 = j + 1 Or z2 = j + 1 Then
+                If z1 = j Or z2 = j Then
                     If PRINCIPALE.RadioButton1.Checked = True Then
                         MsgBox("L'elemento di coordinate:" & vbCrLf & "Xi=" & xi & ", Yi=" & yi & ", Zi=" & zi & vbCrLf & "Xk=" & xk & ", Yk=" & yk & ", Zk= " & zk & vbCrLf & " non ha nodi agli estremi.")
                     Else
@@ -215,7 +215,7 @@ Continua:
             ' Second pass: each line either redefines the row with the same end coordinates or is
             ' appended as a new row.
             For Each ObjID In ID
-                Dim ent As Entity = CType(tm.GetObject(ObjID, OpenMode.ForWrite, True), Entity)
+                Dim ent As Entity = CType(tm.GetObject(ObjID, OpenMode.ForRead, True), Entity)
                 If TypeOf ent Is Line Then
                 Else
                     Continue For
