@@ -91,6 +91,7 @@ Partial Module CmplStr
                         ' none is empty, so the table is treated as packed from row 1.
                         If MatriceTRePIL(AT, 1) = Nothing Then Exit For  'vado all'assegnazione
                     Next
+                    If AT > UBound(MatriceTRePIL, 1) Then AT = UBound(MatriceTRePIL, 1)
                     For L = 1 To AT
                         'Cerco se trovo delle corripondenze tra coord. punti o indici nodi
                         '//*******************************************
@@ -115,6 +116,11 @@ Partial Module CmplStr
                                     MatriceTRePIL(k1 - 1, X) = MatriceTRePIL(k1, X)
                                 Next
                             Next
+                            If Not (MatriceTRePIL(AT, 1) = Nothing) Then
+                                For X = 1 To 50
+                                    MatriceTRePIL(AT, X) = Nothing
+                                Next
+                            End If
                             ' Only the first matching row is removed for each line.
                             Exit For
                         End If
