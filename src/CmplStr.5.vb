@@ -22,7 +22,7 @@ Partial Module CmplStr
 
         Dim ids As ObjectId()
         ' After this loop j is the first row whose column 1 is empty, or UBound + 1 if every row
-        ' is filled. It is the upper bound of the line search below.
+        ' is filled. The line search below stops on the row before it.
         For j = 1 To UBound(MatriceTRePIL)
             If MatriceTRePIL(j, 1) = Nothing Then
                 Exit For
@@ -85,9 +85,9 @@ Partial Module CmplStr
                     ' one entity.
                     For Each id As ObjectId In ids
 
-                        ' Open the object for write
+                        ' Open the object for read
                         Dim acEnt As Entity = _
-                          tm.GetObject(id, OpenMode.ForWrite, True)
+                          tm.GetObject(id, OpenMode.ForRead, True)
                         Dim k As Integer
                         If TypeOf acEnt Is Line Then
                             Dim acLine As Line = acEnt
@@ -100,7 +100,7 @@ Partial Module CmplStr
                             Dim endZ As Double = Math.Round(acLine.EndPoint.Coordinate(2), 2)
                             'ricerca dell'elemento  
                             '1) confronto delle coordinate con quelli in CpMatriceTRePil
-                            For k = 1 To j
+                            For k = 1 To j - 1
                                 ' The match needs all six rounded coordinates to be exactly equal,
                                 ' and in drawing direction. Columns 8-10 must equal the start
                                 ' point and 11-13 the end point, so a line drawn from k to i does
@@ -110,7 +110,7 @@ Partial Module CmplStr
                                 End If
                             Next
                             'confronto con tutti gli elementi di TRePil e Fond, se fallisce avverto il messaggio
-                            If k = j + 1 Then
+                            If k = j Then
                                 MsgBox("L'elemento selezionato non fa parte della struttura di calcolo")
                                 ' Exit For leaves the loop over ids, and since nothing follows the
                                 ' loop, this ends the command.
