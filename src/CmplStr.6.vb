@@ -134,6 +134,11 @@ Partial Module CmplStr
             End If
         Next
 
+        If j = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
+
         Sezioni(j, 1) = "RETTANGOLARE"
         Sezioni(j, 2) = PRINCIPALE.TextBoxNomeSezRett.Text
         Sezioni(j, 3) = Math.Round(c, 2)
