@@ -118,6 +118,9 @@ Partial Module CmplStr
 
         Next liv
 
+        MsgBox("Nessuna riga libera nella tabella delle sezioni")
+        GoTo 1001
+
 Compila:
 
         Sezioni(ContaSteelParasit, 1) = "CIRCOLARE"                        'TIPO SEZIONE
