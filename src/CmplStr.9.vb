@@ -116,6 +116,8 @@ Partial Module CmplStr
                     PRINCIPALE.LabelInerziaYSezT.Text = Math.Round(Sezioni(i, 13), 2)
                     PRINCIPALE.LabelInerziaZSezT.Text = Math.Round(Sezioni(i, 14), 2)
                     GoTo ESCI
+                Else
+                    Exit Sub
                 End If
             End If
         Next
@@ -127,6 +129,10 @@ Partial Module CmplStr
                 Exit For
             End If
         Next
+        If IndiceNuovaSez = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
         Sezioni(IndiceNuovaSez, 1) = "TI"
         Sezioni(IndiceNuovaSez, 2) = PRINCIPALE.TextBoxNomeSezT.Text
         Sezioni(IndiceNuovaSez, 3) = Math.Round(Bas, 2)
