@@ -198,6 +198,9 @@ Partial Module CmplStr
 
         Next j
 
+        MsgBox("Nessuna riga libera nella tabella delle sezioni")
+        Exit Sub
+
 11:
 
         Sezioni(N, 1) = "TUBORETTANGOLARE"
