@@ -334,8 +334,8 @@ Partial Module Funzionalità
             RegionCollection = Autodesk.AutoCAD.DatabaseServices.Region.CreateFromCurves(looparray)
 
             ' Regioni create dai due profili
-            Dim Region1 As Autodesk.AutoCAD.DatabaseServices.Region = RegionCollection(0)
-            Dim Region2 As Autodesk.AutoCAD.DatabaseServices.Region = RegionCollection(1)
+            Dim Region1 As Autodesk.AutoCAD.DatabaseServices.Region = RegionCollection(1)
+            Dim Region2 As Autodesk.AutoCAD.DatabaseServices.Region = RegionCollection(0)
 
             acBlkTblRec.AppendEntity(Region1)
             acTrans.AddNewlyCreatedDBObject(Region1, True)
@@ -384,8 +384,6 @@ Partial Module Funzionalità
             myLine.Erase()
             myPolyline.Erase()
             myPolylinesega.Erase()
-            'Conclusione della transazione
-            acTrans.Commit()
 
 
             Dim Blocco2 As String
@@ -393,6 +391,8 @@ Partial Module Funzionalità
 
             ' Ripristina il layer 0 come layer corrente
             acCurDb.Clayer = acL.Item(Blocco2)
+            'Conclusione della transazione
+            acTrans.Commit()
         Finally
             ' Disposing a transaction that was not committed undoes every object created in it.
             If (Not acTrans Is Nothing) Then

@@ -91,11 +91,9 @@ Public Class Struttura3DTest
         ' UPN 100: b 5 across from the web back at -Ym = -1.55, h 10, tf 0.85, tw 0.6.
         Assert.Equal(Profilo(200, -1.55, -5, -1.55, 5, 3.45, 5, 3.45, 4.15, -0.95, 4.15, -0.95, -4.15,
                              3.45, -4.15, 3.45, -5, -1.55, -5), Punti(S(2).SweepProfile))
-        ' Tubes: the two rings (outer and inner), one the profile and the other subtracted from it.
-        ' The program takes the regions by position and AutoCAD does not promise their order, so
-        ' which ring is which is not checked.
-        Dim Anelli = Function(s3 As Solid3d) {String.Join(" ", Punti(s3.SweepProfile))}.Concat(s3.SweepProfileHoles.Select(Function(h) String.Join(" ", Punti(h)))).OrderBy(Function(t) t).ToArray()
-        Dim Tubo = Function(a As String(), b As String()) {String.Join(" ", a), String.Join(" ", b)}.OrderBy(Function(t) t).ToArray()
+        ' Tubes: the outer ring is the swept profile and the inner ring is subtracted from it.
+        Dim Anelli = Function(s3 As Solid3d) {String.Join(" ", Punti(s3.SweepProfile))}.Concat(s3.SweepProfileHoles.Select(Function(h) String.Join(" ", Punti(h)))).ToArray()
+        Dim Tubo = Function(a As String(), b As String()) {String.Join(" ", a), String.Join(" ", b)}
         Assert.Equal(Tubo(Profilo(300, 10, -20, 10, 20, -10, 20, -10, -20, 10, -20), Profilo(300, 7, -18, 7, 18, -7, 18, -7, -18, 7, -18)), Anelli(S(3)))
         Assert.Equal(Anello(400, 15), Punti(S(4).SweepProfile))
         Assert.Equal(Tubo(Anello(500, 20), Anello(500, 16)), Anelli(S(5)))
