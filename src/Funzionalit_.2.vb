@@ -203,6 +203,7 @@ Partial Module Funzionalità
 
                 Next cS
 
+                If cS > UBound(Sezioni) Then GoTo 4545
 
                 If Sezioni(cS, 1) = "PERSONALIZZATA" Then
 
@@ -409,12 +410,12 @@ Partial Module Funzionalità
                             ln.Erase()
                             acPline3d.Erase()
 
-                            ' Save the new object to the database 
-                            currentTrans.Commit()
-
                             ' Layer 0 is made current again once each member has been drawn.
                             strLayerName = "0"
                             acCurDb.Clayer = acBlkTblCP(strLayerName)
+
+                            ' Save the new object to the database 
+                            currentTrans.Commit()
 
                         End Using
                     End If
