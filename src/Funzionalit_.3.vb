@@ -31,6 +31,7 @@ Partial Module Funzionalità
         START.PRINCIPALE.RadioButtonVisNodi.Text = "Nodi"
         START.PRINCIPALE.RadioButtonVisElem.Text = "Elementi"
         START.PRINCIPALE.GroupBox19.Text = "Visualizza 3D"
+        START.PRINCIPALE.Button28.Text = "Export Documento in Excel"
         START.PRINCIPALE.Button60.Text = "Export Tabulati in Excel"
 
         '-------------------------------------------------------------------------
@@ -120,7 +121,7 @@ Partial Module Funzionalità
         START.PRINCIPALE.Label107.Text = "Coordinata Y"
         START.PRINCIPALE.Label105.Text = "Coordinata Z"
         START.PRINCIPALE.Label103.Text = "Indice"
-        START.PRINCIPALE.Label101.Text = "Constraint"
+        START.PRINCIPALE.Label101.Text = "Vincolo"
         START.PRINCIPALE.Label100.Text = "Coordinata X"
         START.PRINCIPALE.Label98.Text = "Coordinata Y"
         START.PRINCIPALE.Label96.Text = "Coordinata Z"
@@ -398,7 +399,7 @@ Partial Module Funzionalità
         START.PRINCIPALE.Label42.Text = "Coordinate Y"
         START.PRINCIPALE.Label40.Text = "Coordinate Z"
 
-        START.PRINCIPALE.GroupBox3.Text = "L0ADS"
+        START.PRINCIPALE.GroupBox3.Text = "LOADS"
         ' The same non-sequential mapping as in the Italian routine applies. Label49 is "Load 4"
         ' and Label50 is "Load 2".
         START.PRINCIPALE.Label48.Text = "Load 1"
