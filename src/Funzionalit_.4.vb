@@ -212,8 +212,8 @@ Partial Module Funzionalità
             Dim currg As Region
             ' This relies on CreateFromCurves returning exactly two regions, taken here by
             ' position.
-            curta = dbObjCol1(0)
-            currg = dbObjCol1(1)
+            curta = dbObjCol1(1)
+            currg = dbObjCol1(0)
 
             ' Aggiungiamo le regioni allo spazio di modello
             BTrec.AppendEntity(curta)
