@@ -251,11 +251,11 @@ Partial Module Funzionalità
 
             pline.Erase()
 
-            acTrans.Commit()
             ' The current layer is always reset to "0", not to the layer that was active
             ' before the call.
             sLayerName = "0"
             acCurDb.Clayer = acLayTbl(sLayerName)
+            acTrans.Commit()
 
         End Using
 
