@@ -205,12 +205,13 @@ Partial Module Funzionalità
          acLine.Erase()
          acPoly3d.Erase()
 
-         ' Commit changes in the database
-         acTrans.Commit()
-   
          'reimposto il layer 0 e uso la variabile LayerName per conservare il riferimento al layer prima dell'inserimento dell'elemento nel layer 
          LayerName = "0"
          acCurDb.Clayer = acLyrTbl(LayerName)
+
+         ' Commit changes in the database
+         acTrans.Commit()
+   
       End Using
    End Sub
 
