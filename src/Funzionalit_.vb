@@ -207,12 +207,12 @@ Partial Module Funzionalità
 
             acSol3DObj.Erase()
 
-            acTrans.Commit()
-
             Dim LayName0 As String = "0"
 
             ' Makes layer "0" current again once the spheres are drawn.
             acCurDb.Clayer = acLyrTbl(LayName0)
+
+            acTrans.Commit()
 
 
         End Using
