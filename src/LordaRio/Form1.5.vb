@@ -198,9 +198,9 @@ Partial Public Class Form1
         For i_N = 1 To UBound(CmplStr.Nodi, 1)
             If CmplStr.Nodi(i_N, 1) = Nothing Then Exit For
         Next
-        ' After a For loop that runs to the end, i_N is UBound + 1. So this branch catches a full
-        ' scan with no empty row, or an empty first element row.
-        If i_N = UBound(CmplStr.Nodi, 1) + 1 Or CmplStr.MatriceTRePIL(1, 1) = Nothing Then
+        ' i_N = 1 means the first node row is empty. So this branch catches an empty node
+        ' table, or an empty first element row.
+        If i_N = 1 Or CmplStr.MatriceTRePIL(1, 1) = Nothing Then
             MsgBox("Nessuna struttura da Esportare")
             Exit Sub
 
