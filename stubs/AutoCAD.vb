@@ -1293,6 +1293,8 @@ Namespace Autodesk.AutoCAD.Interop
 
     ''' <summary>Keeps every toolbar added, so that a test can read them.</summary>
     Public Class AcadToolbars
+        Implements IEnumerable
+
         Private ReadOnly _toolbars As New List(Of AcadToolbar)
 
         Friend Sub New()
@@ -1312,6 +1314,10 @@ Namespace Autodesk.AutoCAD.Interop
 
         Public Function Item(index As Object) As AcadToolbar
             Return _toolbars(CInt(index))
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _toolbars.GetEnumerator()
         End Function
     End Class
 

@@ -39,7 +39,10 @@ Public Class LordaRioApp
         acadAppObj = CType(cadApp.AcadApplication, AcadApplication)
 
 
-        ' The toolbar is added to the first menu group every time the assembly initializes.
+        ' The toolbar is added to the first menu group unless it is already there.
+        For Each tbExisting As AcadToolbar In acadAppObj.MenuGroups.Item(0).Toolbars
+            If tbExisting.Name = "Structura Software" Then Exit Sub
+        Next
         Dim toolbar As AcadToolbar = _
             acadAppObj.MenuGroups.Item(0).Toolbars.Add("Structura Software")
 
