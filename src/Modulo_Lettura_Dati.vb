@@ -179,7 +179,7 @@ Partial Module Funzionalità
                 Dim Z As Double = CmplStr.Nodi(NODO, 5)
                 Dim Xi(3), Xfi(3), Yi(3), Yfi(3), SX(3), SfX(3), SY(3), SfY(3) As Double
                 ' A larger scale factor gives shorter markers.
-                Dim qesY As Double = START.PRINCIPALE.TextBoxScalaCarCon.Text
+                Dim qesY As Double = Val(START.PRINCIPALE.TextBoxScalaCarCon.Text)
 
 
                 For CAR = 0 To 5
@@ -491,12 +491,13 @@ Partial Module Funzionalità
                 Next
 
             Next NODO
-            acTrans.Commit()
 
             sLayerName = "0"
             ' Puts layer "0" back as current so that later drawing does not land on the marker
             ' layer.
             acCurDb.Clayer = acLyrTbl(sLayerName)
+
+            acTrans.Commit()
 
         End Using
 
