@@ -1169,7 +1169,7 @@ Partial Module START
         SezioniAcciaio(52, 15) = 1940
         SezioniAcciaio(52, 16) = 6.45
         SezioniAcciaio(52, 17) = 1701
-        SezioniAcciaio(52, 18) = 4302000
+        SezioniAcciaio(52, 18) = 43020000
 
         'HE 120 M
         SezioniAcciaio(53, 0) = "HE 120 M"
@@ -1613,6 +1613,26 @@ Partial Module START
         SezioniAcciaio(73, 17) = 1646
         SezioniAcciaio(73, 18) = 27780000
 
+        SezioniAcciaio(74, 0) = "designation"
+        SezioniAcciaio(74, 1) = "g (Kg/m)"
+        SezioniAcciaio(74, 2) = "h (mm)"
+        SezioniAcciaio(74, 3) = "b (mm)"
+        SezioniAcciaio(74, 4) = "tw (mm)"
+        SezioniAcciaio(74, 5) = "tf (mm)"
+        SezioniAcciaio(74, 6) = "r1 (mm)"
+        SezioniAcciaio(74, 7) = "r2 (mm)"
+        SezioniAcciaio(74, 8) = "A (cm2)"
+        SezioniAcciaio(74, 9) = "Iy (cm4)"
+        SezioniAcciaio(74, 10) = "Wy (cm3)"
+        SezioniAcciaio(74, 11) = "Wpl,y (cm3)"
+        SezioniAcciaio(74, 12) = "iy (cm)"
+        SezioniAcciaio(74, 13) = "Iz (cm4)"
+        SezioniAcciaio(74, 14) = "Wz (cm3)"
+        SezioniAcciaio(74, 15) = "Wpl,z (cm3)"
+        SezioniAcciaio(74, 16) = "iz (cm)"
+        SezioniAcciaio(74, 17) = "IT (cm4)"
+        SezioniAcciaio(74, 18) = "Iw (cm6)"
+
         'HE 900 M
         SezioniAcciaio(74, 0) = "HE 900 M"
         SezioniAcciaio(74, 1) = 333
@@ -1633,26 +1653,6 @@ Partial Module START
         SezioniAcciaio(74, 16) = 6.6
         SezioniAcciaio(74, 17) = 1671
         SezioniAcciaio(74, 18) = 34750000
-
-        SezioniAcciaio(74, 0) = "designation"
-        SezioniAcciaio(74, 1) = "g (Kg/m)"
-        SezioniAcciaio(74, 2) = "h (mm)"
-        SezioniAcciaio(74, 3) = "b (mm)"
-        SezioniAcciaio(74, 4) = "tw (mm)"
-        SezioniAcciaio(74, 5) = "tf (mm)"
-        SezioniAcciaio(74, 6) = "r1 (mm)"
-        SezioniAcciaio(74, 7) = "r2 (mm)"
-        SezioniAcciaio(74, 8) = "A (cm2)"
-        SezioniAcciaio(74, 9) = "Iy (cm4)"
-        SezioniAcciaio(74, 10) = "Wy (cm3)"
-        SezioniAcciaio(74, 11) = "Wpl,y (cm3)"
-        SezioniAcciaio(74, 12) = "iy (cm)"
-        SezioniAcciaio(74, 13) = "Iz (cm4)"
-        SezioniAcciaio(74, 14) = "Wz (cm3)"
-        SezioniAcciaio(74, 15) = "Wpl,z (cm3)"
-        SezioniAcciaio(74, 16) = "iz (cm)"
-        SezioniAcciaio(74, 17) = "IT (cm4)"
-        SezioniAcciaio(74, 18) = "Iw (cm6)"
 
 
         'IPE 100

@@ -76,6 +76,7 @@ Public Class MaterialiSezioniTest
                      {P.LabelNomeIPEHE.Text, P.LabelHIPEHE.Text, P.LabelBIPEHE.Text, P.LabelAreaIPEHE.Text, P.LabelIxIPEHE.Text, P.LabelIyIPEHE.Text, P.LabelIzIPEHE.Text})
         Clicca(P.Button40)
         Eliminata("HE 100 A", P.ComboBoxSezPresIPEHE, P.LabelNomeIPEHE, Campi)
+        Assert.Contains("HE 900 M", P.ComboBoxProfiliIPEHE.Items.Cast(Of String)())
     End Sub
 
     <Fact>
