@@ -150,11 +150,11 @@ Partial Module CLC
                 ln.ColorIndex = 3
                 btr1.AppendEntity(ln)
                 tr2.AddNewlyCreatedDBObject(ln, True)
-                tr2.Commit()
                 ' The current layer is set back to "0", which every drawing contains, so later
                 ' user drawing does not land on "Spostata".
                 lyr = "0"
                 db.Clayer = lt(lyr)
+                tr2.Commit()
             End Using
         Next
         ' Regen refreshes the display once, after all elements have been added.

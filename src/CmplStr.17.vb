@@ -145,12 +145,12 @@ Partial Public Module CmplStr
                     Lin.ColorIndex = MatriceTRePil(N, 27)
                     btr.AppendEntity(Lin)
                     tr.AddNewlyCreatedDBObject(Lin, True)
-                    tr.Commit()
 
                     ' Layer 0 is made current again so later drawing does not land on the
                     ' element's layer.
                     RR = "0"
                     db.Clayer = lt(RR)
+                    tr.Commit()
                 End If
             End Using
         Next

@@ -263,12 +263,12 @@ Partial Module Funzionalità
 
             pline3d1.Erase()
             pline3d2.Erase()
-            ' COMMIT OUR CHANGES, AND DISPOSE OF THE TRANSACTION
-            acTrans.Commit()
             ' Layer "0" is made current again after every call, whether or not "Struttura 3D"
             ' existed.
             acChar = "0"
             acCurDb.Clayer = acLyrTbl(acChar)
+            ' COMMIT OUR CHANGES, AND DISPOSE OF THE TRANSACTION
+            acTrans.Commit()
 
         End Using
 

@@ -182,11 +182,11 @@ Partial Module Funzionalità
             plWidPl.Erase()
 
 
-            AcTrans.Commit()
-            ' After commit, the current layer goes back to "0" so later drawing does not land on
+            ' Before commit, the current layer goes back to "0" so later drawing does not land on
             ' the structure layer.
             LayerName = "0"
             acCurDb.Clayer = acLayTab(LayerName)
+            AcTrans.Commit()
         End Using
     End Sub
 
@@ -278,9 +278,9 @@ Partial Module Funzionalità
             ptLine.Erase()
             plWidPl.Erase()
 
-            AcTrans.Commit()
             LayerName = "0"
             acCurDb.Clayer = acLayTab(LayerName)
+            AcTrans.Commit()
         End Using
     End Sub
 End Module

@@ -267,12 +267,12 @@ Partial Module Funzionalità
             acLine.Erase()
             acPoly.Erase()
 
-            ' Save the new object to the database
-            acTrans.Commit()
-
-            ' Layer "0" is made current again after the solid is committed.
+            ' Layer "0" is made current again before the solid is committed.
             sLayerName = "0"
             acCurDb.Clayer = acLyrTbl(sLayerName)
+
+            ' Save the new object to the database
+            acTrans.Commit()
         End Using
 
     End Sub
