@@ -186,14 +186,14 @@ Partial Module CLC
         'TRASFORMAZIONE
 
         Dim ScalaN, ScalaTy, ScalaTz, ScalaMxg, ScalaMyg, ScalaMzg As Double
-        ' An empty box falls back to 100. Any other text is converted implicitly, so non-numeric
-        ' text throws here, and "0" gives infinite or NaN ordinates instead of an error.
-        If PRINCIPALE.TextBoxScalaDiagrN.Text = "" Then ScalaN = 100 Else ScalaN = PRINCIPALE.TextBoxScalaDiagrN.Text
-        If PRINCIPALE.TextBoxScalaDiagrTy.Text = "" Then ScalaTy = 100 Else ScalaTy = PRINCIPALE.TextBoxScalaDiagrTy.Text
-        If PRINCIPALE.TextBoxScalaDiagrTz.Text = "" Then ScalaTz = 100 Else ScalaTz = PRINCIPALE.TextBoxScalaDiagrTz.Text
-        If PRINCIPALE.TextBoxScalaDiagrMx.Text = "" Then ScalaMxg = 100 Else ScalaMxg = PRINCIPALE.TextBoxScalaDiagrMx.Text
-        If PRINCIPALE.TextBoxScalaDiagrMy.Text = "" Then ScalaMyg = 100 Else ScalaMyg = PRINCIPALE.TextBoxScalaDiagrMy.Text
-        If PRINCIPALE.TextBoxScalaDiagrMz.Text = "" Then ScalaMzg = 100 Else ScalaMzg = PRINCIPALE.TextBoxScalaDiagrMz.Text
+        ' An empty box falls back to 100. Any other text is read with Val, which takes the point
+        ' as the decimal separator, and "0" gives infinite or NaN ordinates instead of an error.
+        If PRINCIPALE.TextBoxScalaDiagrN.Text = "" Then ScalaN = 100 Else ScalaN = Val(PRINCIPALE.TextBoxScalaDiagrN.Text)
+        If PRINCIPALE.TextBoxScalaDiagrTy.Text = "" Then ScalaTy = 100 Else ScalaTy = Val(PRINCIPALE.TextBoxScalaDiagrTy.Text)
+        If PRINCIPALE.TextBoxScalaDiagrTz.Text = "" Then ScalaTz = 100 Else ScalaTz = Val(PRINCIPALE.TextBoxScalaDiagrTz.Text)
+        If PRINCIPALE.TextBoxScalaDiagrMx.Text = "" Then ScalaMxg = 100 Else ScalaMxg = Val(PRINCIPALE.TextBoxScalaDiagrMx.Text)
+        If PRINCIPALE.TextBoxScalaDiagrMy.Text = "" Then ScalaMyg = 100 Else ScalaMyg = Val(PRINCIPALE.TextBoxScalaDiagrMy.Text)
+        If PRINCIPALE.TextBoxScalaDiagrMz.Text = "" Then ScalaMzg = 100 Else ScalaMzg = Val(PRINCIPALE.TextBoxScalaDiagrMz.Text)
 
         ' Indexed by yyOrd so that the same index picks both the scale and the column of
         ' MatriceSollElemento; entries 0 and 1 stay at zero.

@@ -53,10 +53,10 @@ Partial Friend Module CLC
             ' Save the New layer to the layer table   
             acTrans.Commit()
         End Using
-        ' An empty box falls back to 100 and writes that value back. Text that is not a number
-        ' throws InvalidCastException on the implicit conversion.
-        If PRINCIPALE.TextBoxScalaDeformXY.Text = "" Then scalaposxy = 100 : PRINCIPALE.TextBoxScalaDeformXY.Text = 100 Else scalaposxy = PRINCIPALE.TextBoxScalaDeformXY.Text
-        If PRINCIPALE.TextBoxScalaDeformZ.Text = "" Then scalaposz = 100 : PRINCIPALE.TextBoxScalaDeformZ.Text = 100 Else scalaposz = PRINCIPALE.TextBoxScalaDeformZ.Text
+        ' An empty box falls back to 100 and writes that value back. Val takes the point as the
+        ' decimal separator, whatever the regional settings.
+        If PRINCIPALE.TextBoxScalaDeformXY.Text = "" Then scalaposxy = 100 : PRINCIPALE.TextBoxScalaDeformXY.Text = 100 Else scalaposxy = Val(PRINCIPALE.TextBoxScalaDeformXY.Text)
+        If PRINCIPALE.TextBoxScalaDeformZ.Text = "" Then scalaposz = 100 : PRINCIPALE.TextBoxScalaDeformZ.Text = 100 Else scalaposz = Val(PRINCIPALE.TextBoxScalaDeformZ.Text)
         Wsx = MatriceElementiGlob(i, 30)
         '_________________________________________________________________________________________________________
         If MatriceElementiGlob(i, 2) = "TRF" Then

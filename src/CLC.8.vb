@@ -95,7 +95,7 @@ Partial Module CLC
             NodoFinY = CmplStr.MatriceElementiGlob(Cntr, 12)
             NodoFinZ = CmplStr.MatriceElementiGlob(Cntr, 13)
             ' The same scale applies to every element and to all three axes.
-            FattoreConversione = CDbl(START.PRINCIPALE.TextBoxScalaDeformXY.Text)
+            FattoreConversione = Val(START.PRINCIPALE.TextBoxScalaDeformXY.Text)
             ' Node n uses rows 6n-5 to 6n, and only the first three (X, Y, Z) are read here.
             ' Example: node 3 reads rows 13, 14 and 15.
             DefInizX = AusilioDefGlob((6 * NodoInizNum) - 5, 2) * FattoreConversione

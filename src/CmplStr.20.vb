@@ -276,7 +276,7 @@ Partial Module Funzionalità
                 ' in the same view.
                 acText.Normal = New Autodesk.AutoCAD.Geometry.Vector3d(0, -1, 0)
                 acText.Position = New Autodesk.AutoCAD.Geometry.Point3d(med(0), med(1), med(2))
-                acText.Height = START.PRINCIPALE.TextBoxScalaNode.Text
+                acText.Height = Val(START.PRINCIPALE.TextBoxScalaNode.Text)
                 acText.TextString = TestoNodo
                 acBlkTblRec.AppendEntity(acText)
                 acTrans.AddNewlyCreatedDBObject(acText, True)

@@ -316,7 +316,7 @@ Partial Module Funzionalità
 
                     ' Per9 is read from the text box, which was already checked to be numeric and
                     ' free of commas.
-                    Per9 = START.PRINCIPALE.TextBoxScalaCarDis.Text
+                    Per9 = Val(START.PRINCIPALE.TextBoxScalaCarDis.Text)
 
                     ' Giro nei Carichi Distribuiti
                     For i3 = 0 To 5

@@ -153,7 +153,7 @@ Partial Module Funzionalità
             End If
 
             ' The scale text is the sphere radius; an empty box has already become 20.
-            Dim dblRadius As Double = PRINCIPALE.TextBoxScalaSfera.Text
+            Dim dblRadius As Double = Val(PRINCIPALE.TextBoxScalaSfera.Text)
 
             ' One sphere is built at the origin as a template, cloned and moved to each node, then
             ' erased after the loop, so only the node spheres remain.

@@ -902,7 +902,7 @@ Partial Module MdlCLC
                 YJ = MatriceTRePILMdl(PresElm, 12)
                 ZJ = MatriceTRePILMdl(PresElm, 13)
 
-                Scala = START.PRINCIPALE.TextBoxScalaDeformMdl.Text
+                Scala = Val(START.PRINCIPALE.TextBoxScalaDeformMdl.Text)
 
                 ' Only the three translations of each end are used; for example, node 4 reads rows
                 ' 19-21 of column PresModSpo. Each member is drawn as a straight line between its
