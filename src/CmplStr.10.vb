@@ -198,6 +198,10 @@ Partial Module CmplStr
             End If
         Next I
 ESCI_DA_RICERCA:
+        If Libero = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
         Sezioni(Libero, 1) = "ELLE"
         Sezioni(Libero, 2) = PRINCIPALE.TextBoxNomeSezL.Text
         Sezioni(Libero, 3) = Math.Round(B, 2)

@@ -99,6 +99,10 @@ Partial Module CmplStr
                 Exit For
             End If
         Next i
+        If U = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
 
         Sezioni(U, 1) = "PERSONALIZZATA"
         Sezioni(U, 2) = PRINCIPALE.TextBoxNomeSezPers.Text

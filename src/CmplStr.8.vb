@@ -117,6 +117,10 @@ Partial Module CmplStr  'This module is shared by all the forms of the Applicati
                 Exit For
             End If
         Next
+        If k = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
         Sezioni(k, 1) = "TUBOCIRCOLARE"
         Sezioni(k, 2) = START.PRINCIPALE.TextBoxNomeSezTubCirc.Text 'Nome Sezione
         Sezioni(k, 3) = Math.Round(d, 2)
@@ -179,6 +183,10 @@ Partial Module CmplStr  'This module is shared by all the forms of the Applicati
                 Exit For
             End If
         Next
+        If s_uo = 0 Then
+            MsgBox("Nessuna riga libera nella tabella delle sezioni")
+            Exit Sub
+        End If
         ' Column 1 holds the profile name, not a type tag as for the tube.
         Sezioni(s_uo, 1) = START.PRINCIPALE.LabelNomeIPEHE.Text 'Range
         Sezioni(s_uo, 2) = START.PRINCIPALE.LabelNomeIPEHE.Text 'NomeSezione
