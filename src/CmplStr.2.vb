@@ -152,7 +152,7 @@ Partial Module CmplStr
             For Each id As ObjectId In ids
                 ' Objects are opened with openErased True, so erased entities in the set are read
                 ' too.
-                Dim ent As Entity = DirectCast(tm.GetObject(id, OpenMode.ForWrite, True), Entity)
+                Dim ent As Entity = DirectCast(tm.GetObject(id, OpenMode.ForRead, True), Entity)
 
                 ' A non-line is skipped, and the warning is shown only once per command.
                 If Not TypeOf ent Is Line Then
@@ -250,7 +250,7 @@ Partial Module CmplStr
             For Each id As ObjectId In ids
                 ' The second pass reopens every object and skips non-lines without a message,
                 ' since the first pass already warned.
-                Dim ent As Entity = DirectCast(tm.GetObject(id, OpenMode.ForWrite, True), Entity)
+                Dim ent As Entity = DirectCast(tm.GetObject(id, OpenMode.ForRead, True), Entity)
                 If Not TypeOf ent Is Line Then Continue For
                 mLine = DirectCast(ent, Line)
                 XI1 = Math.Round(mLine.StartPoint(0), 2)
