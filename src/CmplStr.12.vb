@@ -330,6 +330,11 @@ Partial Module CmplStr
             End If
         Next i2
 
+        If i1 > v2 Then
+            MsgBox("Tabella dei carichi piena.")
+            Exit Sub
+        End If
+
         If START.PRINCIPALE.OptionButtonCarXTer.Checked = True Then
             If START.PRINCIPALE.OptionButtonCarTerPer.Checked = True Then Carichi(i1, 1) = "CarXTerPer"
             If START.PRINCIPALE.OptionButtonCarTerVar.Checked = True Then Carichi(i1, 1) = "CarXTerVar"
