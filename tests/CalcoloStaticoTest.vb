@@ -127,7 +127,7 @@ Friend Module ModelliDiCalcolo
     End Sub
 
     ''' <summary>
-    ''' The cantilever of issue 8, calculated: node 1 (0,0,0) fixed, node 2 (300,0,0) free with a
+    ''' A cantilever, calculated: node 1 (0,0,0) fixed, node 2 (300,0,0) free with a
     ''' Z load -1000, "Rett 30x50" in "CALCESTRUZZO tipo", combination C1 with self weight 1.
     ''' </summary>
     Sub Mensola()
