@@ -4,8 +4,8 @@ Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports System.Runtime.InteropServices
 
-Partial Module CLC
-    Public Sub ElmnCombCar()
+Partial Module Calcolo
+    Public Sub EliminaCombinazioneCarichi()
         'Cerco il punto di inserimento della Combinazione
         For i = 1 To UBound(Combinazioni)
             If Combinazioni(i, 1) = Nothing Then

@@ -3,9 +3,9 @@ Imports System.Drawing.Drawing2D
 Imports System.Math
 Imports Microsoft.Office.Interop.Excel
 
-Partial Module CLC
+Partial Module Calcolo
 
-    Public Sub ClcStc()
+    Public Sub CalcoloStatico()
 
 
         If MatriceTRePIL(1, 1) = Nothing Then
@@ -45,7 +45,7 @@ Partial Module CLC
         End If
 
 
-        AggStrGlb()
+        AggiornaStrutturaGlobale()
         Dim tnod, tele As Integer
         Dim z, ze, zc, zv As Integer
 
@@ -197,13 +197,13 @@ Partial Module CLC
 
             ' If modcalc matches none of these, rgdznull keeps the previous element's matrix.
             If modcalc = "Tr e Pil" Then
-                rgdznull = MtrRgdzGeneral3(lung, Dirmod, modelast, altezzatrf, areatrf, JxTrf, JyTrf, JJY, F1, F2, bmodul, R50, R60, F3, PsvLibNodoI, PsvLibNodoJ, respostraspostaabaricentro, fon(1), fon(2), fon(3))
+                rgdznull = MatriceRigidezzaGeneral3(lung, Dirmod, modelast, altezzatrf, areatrf, JxTrf, JyTrf, JJY, F1, F2, bmodul, R50, R60, F3, PsvLibNodoI, PsvLibNodoJ, respostraspostaabaricentro, fon(1), fon(2), fon(3))
             End If
             If modcalc = "TRF" Then
-                rgdznull = MtrRgdzFondazioni(lung, Dirmod, modelast, isezTrf, dimens1, altezzatrf, areatrf, JxTrf, JyTrf, JJY)
+                rgdznull = MatriceRigidezzaFondazioni(lung, Dirmod, modelast, isezTrf, dimens1, altezzatrf, areatrf, JxTrf, JyTrf, JJY)
             End If
             If modcalc = "TRFc" Then
-                rgdznull = MtrRgdzFondazioni(lung, Dirmod, modelast, isezTrf, dimens1, altezzatrf, areatrf, JxTrf, JyTrf, JJY)
+                rgdznull = MatriceRigidezzaFondazioni(lung, Dirmod, modelast, isezTrf, dimens1, altezzatrf, areatrf, JxTrf, JyTrf, JJY)
             End If
 
             Xi = MatriceElementiGlob(y, 8)
@@ -511,7 +511,7 @@ Partial Module CLC
                     MsgBox("The structure is unstable")
                 End If
 
-                ' Leaving here skips FnlRslt, so SpiaCalcolo is not set and no displacements are
+                ' Leaving here skips RisultatiFinali, so SpiaCalcolo is not set and no displacements are
                 ' stored.
                 Exit Sub
 
@@ -559,8 +559,8 @@ Partial Module CLC
             AusilioDefGlob(m, 2) = x(m)
         Next m
 
-        ' FnlRslt runs only after AusilioDefGlob holds this solve's displacements.
-        FnlRslt()
+        ' RisultatiFinali runs only after AusilioDefGlob holds this solve's displacements.
+        RisultatiFinali()
 
         ' SpiaCalcolo is set only when every step above has completed.
         SpiaCalcolo = True

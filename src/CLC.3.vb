@@ -1,9 +1,9 @@
 Imports Microsoft.Office.Interop
 Imports System.Math
 
-Partial Module CLC
+Partial Module Calcolo
 
-    Sub FnlRslt()
+    Sub RisultatiFinali()
 
 
         Dim AltezzaEl, BaseEl, CopriferroEl, AreaEl As Double
@@ -73,7 +73,7 @@ Partial Module CLC
 
             Vrs2 = MatriceElementiGlob(Asta, 30)
             BATM = MatriceElementiGlob(Asta, 14)
-            ' The Winkler constant of a foundation piece, as ClcStc reads it for the solve.
+            ' The Winkler constant of a foundation piece, as CalcoloStatico reads it for the solve.
             FattPer = MatriceElementiGlob(Asta, 29)
             For Vrs1 = 1 To UBound(Sezioni)
                 ' Sections and materials are matched by name; if none matches, the values from the
@@ -130,15 +130,15 @@ Partial Module CLC
             ' Only these three element types build a matrix; any other type keeps the matrix from
             ' the previous element.
             If Asta01 = "Tr e Pil" Then
-                RGDZGlob = MtrRgdzGeneral3(BATM, FYK, FCK, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK, ParEl1, ParEl2, ParEl3, ParEl4, ParEl5, ParEl6, ParEl7, ParEl8, ParEl9, ParEl10, ParEl11, ParEl12)
+                RGDZGlob = MatriceRigidezzaGeneral3(BATM, FYK, FCK, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK, ParEl1, ParEl2, ParEl3, ParEl4, ParEl5, ParEl6, ParEl7, ParEl8, ParEl9, ParEl10, ParEl11, ParEl12)
             End If
 
             If Asta01 = "TRF" Then
-                RGDZGlob = MtrRgdzFondazioni(BATM, FYK, FCK, AreaRinfInf, FattPer, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK)
+                RGDZGlob = MatriceRigidezzaFondazioni(BATM, FYK, FCK, AreaRinfInf, FattPer, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK)
             End If
 
             If Asta01 = "TRFc" Then
-                RGDZGlob = MtrRgdzFondazioni(BATM, FYK, FCK, AreaRinfInf, FattPer, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK)
+                RGDZGlob = MatriceRigidezzaFondazioni(BATM, FYK, FCK, AreaRinfInf, FattPer, BaseEl, AltezzaEl, CopriferroEl, AreaEl, FIK)
             End If
             TAMEGL = MatriceElementiGlob(Asta, 8)
             QMEGL = MatriceElementiGlob(Asta, 9)

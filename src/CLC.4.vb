@@ -12,8 +12,8 @@ Imports Autodesk.AutoCAD.GraphicsSystem
 
 Imports Autodesk
 Imports System
-Partial Module CLC
-    Sub Dgr()
+Partial Module Calcolo
+    Sub Diagrammi()
         Dim Lt As Double
         Dim n, j As Integer
         ' Diagrams need the stress results of a completed calculation; RadioButton1 selects the
@@ -315,7 +315,7 @@ Partial Module CLC
                 MatriceSollElemento(Sez, 7) = -Mx01 * Xi + Xi ^ 2 / 2 * (Mx01 + Mx01g) / Lf + Tz0mid
 
             Next Sez
-            Call DisegnaDgr(NumEl)
+            Call DisegnaDiagrammi(NumEl)
             GoTo 555
 444:
             ' Unsegmented elements read both ends from their own row.
@@ -346,7 +346,7 @@ Partial Module CLC
                 MatriceSollElemento(Sez, 6) = -mxs * Xi + Xi ^ 2 / 2 * (mxs + mxe) / Lt - Tz01
                 MatriceSollElemento(Sez, 7) = -Mx01 * Xi + Xi ^ 2 / 2 * (Mx01 + Mx01g) / Lt + Tz0mid
             Next Sez
-            Call DisegnaDgr(NumEl)
+            Call DisegnaDiagrammi(NumEl)
 555:
         Next NumEl
 

@@ -7,7 +7,7 @@ Imports Autodesk.AutoCAD.Runtime
 Imports System.Math
 Imports Microsoft.Office.Interop
 
-Partial Module CLC
+Partial Module Calcolo
 
 #Region "ENERGIEMENU"
 
@@ -19,7 +19,7 @@ Partial Module CLC
     ''' Draws six diagrams for element row i of MatriceElementiGlob, one 3D polyline per component
     ''' on its own layer, each committed in its own transaction.
     ''' </summary>
-    Public Sub DisegnaDgr(ByVal i As Integer)
+    Public Sub DisegnaDiagrammi(ByVal i As Integer)
 
         'BORDO
         Dim acDocCorref As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument

@@ -1,6 +1,6 @@
-Imports STRUCTURA.CLC
+Imports STRUCTURA.Calcolo
 Imports STRUCTURA.CMD
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 Imports STRUCTURA.MODULO_GRAFICA
 Imports STRUCTURA.MODULO_SCAMBIO
 Imports STRUCTURA.START
@@ -14,8 +14,8 @@ Imports Autodesk.AutoCAD.GraphicsInterface
 Imports System.Windows.Forms
 Imports System.Math
 
-Partial Module CLC
-    Sub Defrmt()
+Partial Module Calcolo
+    Sub Deformata()
         ' Nothing is drawn until SpiaCalcolo is True. RadioButton1 picks Italian messages,
         ' otherwise English, and every check below does the same.
         If SpiaCalcolo = False Then
@@ -229,7 +229,7 @@ Partial Module CLC
 
                 ' MatriceSpostElemento is filled for element j before this call. The GoTo that
                 ' follows keeps execution out of the end-node branch below.
-                DisegnaDefrmt(j, Ni)
+                DisegnaDeformata(j, Ni)
                 GoTo UIIInuovo
 
 ' Reached only by the GoTo from "Tr e Pil". The jump skips the declarations above, so every result
@@ -391,7 +391,7 @@ BypassSpostValontario:
 
                 Next
 
-                DisegnaDefrmt(j, Ni)
+                DisegnaDeformata(j, Ni)
             End If
 
 

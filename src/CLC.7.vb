@@ -9,13 +9,13 @@ Imports STRUCTURA.Nodo
 Imports STRUCTURA.Object3D
 Imports System.Math
 
-Partial Friend Module CLC
+Partial Friend Module Calcolo
     ''' <summary>
     ''' Draws element i deformed as an 11-vertex red 3D polyline on layer "Deformata Statica", using
     ''' the element's end coordinates, the nodal displacements in AusilioDefGlob and the local
     ''' station points in MatriceSpostElemento.
     ''' </summary>
-    Public Sub DisegnaDefrmt(ByVal i As Integer, ByVal Nnodi As Integer)
+    Public Sub DisegnaDeformata(ByVal i As Integer, ByVal Nnodi As Integer)
         'stampa deformata usando coordinate globali
         Dim Wsx As Integer
         Dim fi, ff As Integer

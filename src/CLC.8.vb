@@ -1,9 +1,9 @@
-Partial Module CLC
+Partial Module Calcolo
     ''' <summary>
     ''' Redraws every element as a straight line between its two displaced end nodes on layer
     ''' "Spostata". Earlier lines on that layer are removed first.
     ''' </summary>
-    Public Sub Spst()
+    Public Sub Spostata()
         Dim DefInizX As Double
         Dim DefInizY As Double
         Dim DefFinX As Double
@@ -31,7 +31,7 @@ Partial Module CLC
         Dim NuovoNodoInizZ As Double
         ' Drawing is refused until the structure has been calculated, since the displacement table
         ' would not match the current model.
-        If CmplStr.SpiaCalcolo = True Then
+        If CompilaStruttura.SpiaCalcolo = True Then
         Else
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox(" La Struttura deve essere prima aggiornata e calcolata")
@@ -77,23 +77,23 @@ Partial Module CLC
         ' Each loop stops at the first empty row. If none is empty, the counter ends at UBound +
         ' 1, so "counter - 1" is always the number of filled rows. Example: rows 1-4 filled, row 5
         ' empty gives 4.
-        For Cntr = 1 To UBound(CmplStr.NodiGlob, 1)
-            If CmplStr.NodiGlob(Cntr, 1) = Nothing Then Exit For
+        For Cntr = 1 To UBound(CompilaStruttura.NodiGlob, 1)
+            If CompilaStruttura.NodiGlob(Cntr, 1) = Nothing Then Exit For
         Next
-        For Cntr1 = 1 To UBound(CmplStr.MatriceElementiGlob, 1)
-            If CmplStr.MatriceElementiGlob(Cntr1, 1) = Nothing Then Exit For
+        For Cntr1 = 1 To UBound(CompilaStruttura.MatriceElementiGlob, 1)
+            If CompilaStruttura.MatriceElementiGlob(Cntr1, 1) = Nothing Then Exit For
         Next
         CntrNdi = Cntr - 1
         CntrEl = Cntr1 - 1
         For Cntr = 1 To CntrEl
-            NodoInizNum = CmplStr.MatriceElementiGlob(Cntr, 4)
-            NodoFinNum = CmplStr.MatriceElementiGlob(Cntr, 6)
-            NodoInizX = CmplStr.MatriceElementiGlob(Cntr, 8)
-            NodoInizY = CmplStr.MatriceElementiGlob(Cntr, 9)
-            NodoInizZ = CmplStr.MatriceElementiGlob(Cntr, 10)
-            NodoFinX = CmplStr.MatriceElementiGlob(Cntr, 11)
-            NodoFinY = CmplStr.MatriceElementiGlob(Cntr, 12)
-            NodoFinZ = CmplStr.MatriceElementiGlob(Cntr, 13)
+            NodoInizNum = CompilaStruttura.MatriceElementiGlob(Cntr, 4)
+            NodoFinNum = CompilaStruttura.MatriceElementiGlob(Cntr, 6)
+            NodoInizX = CompilaStruttura.MatriceElementiGlob(Cntr, 8)
+            NodoInizY = CompilaStruttura.MatriceElementiGlob(Cntr, 9)
+            NodoInizZ = CompilaStruttura.MatriceElementiGlob(Cntr, 10)
+            NodoFinX = CompilaStruttura.MatriceElementiGlob(Cntr, 11)
+            NodoFinY = CompilaStruttura.MatriceElementiGlob(Cntr, 12)
+            NodoFinZ = CompilaStruttura.MatriceElementiGlob(Cntr, 13)
             ' The same scale applies to every element and to all three axes.
             FattoreConversione = Val(START.PRINCIPALE.TextBoxScalaDeformXY.Text)
             ' Node n uses rows 6n-5 to 6n, and only the first three (X, Y, Z) are read here.
@@ -163,7 +163,7 @@ Partial Module CLC
     ''' <summary>
     ''' Erases every model-space entity on "Spostata". The layer itself stays in the layer table.
     ''' </summary>
-    Public Sub ElmnSpst()
+    Public Sub EliminaSpostata()
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Using tr As Autodesk.AutoCAD.DatabaseServices.Transaction = db.TransactionManager.StartTransaction()
@@ -189,9 +189,9 @@ Partial Module CLC
         Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor.Regen()
     End Sub
     ''' <summary>
-    ''' Same as ElmnSpst, but for the layer "Deformata Statica".
+    ''' Same as EliminaSpostata, but for the layer "Deformata Statica".
     ''' </summary>
-    Public Sub ElmnDefrmt()
+    Public Sub EliminaDeformata()
         Dim doc As Autodesk.AutoCAD.ApplicationServices.Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim db As Autodesk.AutoCAD.DatabaseServices.Database = doc.Database
         Using tr As Autodesk.AutoCAD.DatabaseServices.Transaction = db.TransactionManager.StartTransaction()

@@ -21,7 +21,7 @@ Imports System.Windows
 Imports Microsoft
 Imports Autodesk
 
-Partial Module CLC
+Partial Module Calcolo
 
     ''' <summary>
     ''' Checks the load-combination form and stores it in Combinazioni. The checks run in this
@@ -32,7 +32,7 @@ Partial Module CLC
     ''' clears the offending load box. Messages are in Italian when RadioButton1 is checked,
     ''' otherwise in English.
     ''' </summary>
-    Public Sub NvCombCar()
+    Public Sub NuovaCombinazioneCarichi()
         Dim i As Integer
         Dim ii As Integer
         If START.PRINCIPALE.TextBoxNomeCombCar.Text = "" Then

@@ -1,5 +1,5 @@
 Imports System.Math
-Partial Module CLC
+Partial Module Calcolo
     ''' <summary>
     ''' Unsized until ReDim; access before then fails.
     ''' </summary>

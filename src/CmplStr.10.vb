@@ -1,13 +1,13 @@
 Imports Microsoft.Office.Interop
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
 
     ''' <summary>
     ''' Validates the L-section fields, computes area, Ix, Iy and It, then stores them in Sezioni. A
     ''' row with the same name is overwritten, otherwise the first free row is used.
     ''' </summary>
-    Public Sub NvSzL()
+    Public Sub NuovaSezioneL()
 
         Dim B As Single
         Dim H As Single
@@ -231,7 +231,7 @@ FINEESISTE:
     ''' Deletes a rectangular section unless it is the default or is named in column 15 of
     ''' MatriceTRePIL.
     ''' </summary>
-    Public Sub ElmnSz()
+    Public Sub EliminaSezione()
 
         Dim a As Integer
         Dim b As Integer
@@ -290,9 +290,9 @@ Chiudi:
     End Sub
 
     ''' <summary>
-    ''' Same rules as ElmnSz, applied to the rectangular-tube fields.
+    ''' Same rules as EliminaSezione, applied to the rectangular-tube fields.
     ''' </summary>
-    Public Sub ElmnSzTubRett()
+    Public Sub EliminaSezioneTubRett()
 
         Dim a As Integer
         Dim b As Integer
@@ -347,10 +347,10 @@ Chiudi:
     End Sub
 
     ''' <summary>
-    ''' Same rules as ElmnSz, for the section named in the name box or label Nome. Then Nome and
+    ''' Same rules as EliminaSezione, for the section named in the name box or label Nome. Then Nome and
     ''' the fields of Campi are cleared: text boxes emptied, labels reset to "-".
     ''' </summary>
-    Sub ElmnSzPannello(ByVal Nome As Control, ByVal ParamArray Campi() As Control)
+    Sub EliminaSezionePannello(ByVal Nome As Control, ByVal ParamArray Campi() As Control)
 
         Dim a As Integer
         Dim b As Integer
@@ -392,28 +392,28 @@ Chiudi:
 
     End Sub
 
-    Public Sub ElmnSzIHC()
-        ElmnSzPannello(PRINCIPALE.LabelNomeIPEHE, PRINCIPALE.LabelHIPEHE, PRINCIPALE.LabelBIPEHE, PRINCIPALE.LabelspessAnima, PRINCIPALE.LabelspessAla,
+    Public Sub EliminaSezioneIHC()
+        EliminaSezionePannello(PRINCIPALE.LabelNomeIPEHE, PRINCIPALE.LabelHIPEHE, PRINCIPALE.LabelBIPEHE, PRINCIPALE.LabelspessAnima, PRINCIPALE.LabelspessAla,
                        PRINCIPALE.LabelAreaIPEHE, PRINCIPALE.LabelDistBordBaricen, PRINCIPALE.LabelIxIPEHE, PRINCIPALE.LabelIyIPEHE, PRINCIPALE.LabelIzIPEHE)
     End Sub
 
-    Public Sub ElmnSzCirc()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezCirc, PRINCIPALE.TextBoxDiamCirc,
+    Public Sub EliminaSezioneCirc()
+        EliminaSezionePannello(PRINCIPALE.TextBoxNomeSezCirc, PRINCIPALE.TextBoxDiamCirc,
                        PRINCIPALE.LabelAreaSezCirc, PRINCIPALE.LabelInerziaXSezCirc, PRINCIPALE.LabelInerziaYSezCirc, PRINCIPALE.LabelInerziaZSezCirc)
     End Sub
 
-    Public Sub ElmnSzTubCirc()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezTubCirc, PRINCIPALE.TextBoxDiamTubCirc, PRINCIPALE.TextBoxSpessTubCirc,
+    Public Sub EliminaSezioneTubCirc()
+        EliminaSezionePannello(PRINCIPALE.TextBoxNomeSezTubCirc, PRINCIPALE.TextBoxDiamTubCirc, PRINCIPALE.TextBoxSpessTubCirc,
                        PRINCIPALE.LabelAreaSezTubCirc, PRINCIPALE.LabelInerziaXSezTubCirc, PRINCIPALE.LabelInerziaYSezTubCirc, PRINCIPALE.LabelInerziaZSezTubCirc)
     End Sub
 
-    Public Sub ElmnSzT()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezT, PRINCIPALE.TextBoxBaseT, PRINCIPALE.TextBoxAltT, PRINCIPALE.TextBoxSpessBaseT, PRINCIPALE.TextBoxSpessAltT,
+    Public Sub EliminaSezioneT()
+        EliminaSezionePannello(PRINCIPALE.TextBoxNomeSezT, PRINCIPALE.TextBoxBaseT, PRINCIPALE.TextBoxAltT, PRINCIPALE.TextBoxSpessBaseT, PRINCIPALE.TextBoxSpessAltT,
                        PRINCIPALE.LabelAreaSezT, PRINCIPALE.LabelInerziaXSezT, PRINCIPALE.LabelInerziaYSezT, PRINCIPALE.LabelInerziaZSezT)
     End Sub
 
-    Public Sub ElmnSzL()
-        ElmnSzPannello(PRINCIPALE.TextBoxNomeSezL, PRINCIPALE.TextBoxBaseL, PRINCIPALE.TextBoxAltL, PRINCIPALE.TextBoxSpessBaseL, PRINCIPALE.TextBoxSpessAltL,
+    Public Sub EliminaSezioneL()
+        EliminaSezionePannello(PRINCIPALE.TextBoxNomeSezL, PRINCIPALE.TextBoxBaseL, PRINCIPALE.TextBoxAltL, PRINCIPALE.TextBoxSpessBaseL, PRINCIPALE.TextBoxSpessAltL,
                        PRINCIPALE.LabelAreaSezL, PRINCIPALE.LabelInerziaXSezL, PRINCIPALE.LabelInerziaYSezL, PRINCIPALE.LabelInerziaZSezL)
     End Sub
 

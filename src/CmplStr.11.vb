@@ -1,7 +1,7 @@
 Imports System.Math
 Imports Microsoft.Office.Interop
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
 #Region "Metodi Cls_Sezioni"
 
@@ -11,7 +11,7 @@ Partial Module CmplStr
     ''' confirmation or fills the first free row. Columns 4 to 10 and 15 get "////" because a custom
     ''' section only has a footprint, an area and three inertias.
     ''' </summary>
-    Sub NvSzPrs()
+    Sub NuovaSezionePers()
         If PRINCIPALE.TextBoxNomeSezPers.Text = "" Then
             MsgBox("Immettere un Nome per la sezione")
             Exit Sub
@@ -133,7 +133,7 @@ Aggiorna:
     ''' Deletes the section named in the box, unless a row of MatriceTRePIL uses it. Then it clears
     ''' the input boxes and refreshes the section list.
     ''' </summary>
-    Sub ElmnSzPrs()
+    Sub EliminaSezionePers()
         Dim i, n As Integer
         ' n stops at the first row whose column 1 is empty, so only rows 1 to n-1 are treated as
         ' in use. Column 15 of each of those rows holds the name of the section it uses.
@@ -176,7 +176,7 @@ Aggiorna:
     ''' Checks the material fields, derives the shear modulus, and redefines or appends a material
     ''' row. The two default materials cannot be redefined.
     ''' </summary>
-    Sub NvMt()
+    Sub NuovoMateriale()
         Dim DP As Double
         Dim Prc As Double
         Dim Pn As Double

@@ -5,13 +5,13 @@ Imports Microsoft.Office.Interop.Excel
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
     ''' <summary>
     ''' Removes the material named in TextBoxNomeMat from Materiali, unless it is one of the two
     ''' built-in materials or some row of MatriceTRePIL uses it in column 16.
     ''' </summary>
-    Sub ElmnMt()
+    Sub EliminaMateriale()
         Dim NuovoIncr As Integer
         Dim k As Integer
         Dim i As Integer
@@ -79,7 +79,7 @@ Partial Module CmplStr
     ''' Adds a distributed load from the dialog in the first free row of Carichi, or redefines the
     ''' row that already has its name after a Yes answer. Writes columns 1, 2, 3 and 8.
     ''' </summary>
-    Sub NvCrcDstr()
+    Sub NuovoCaricoDistribuito()
         Dim lungh, i, i1, i2 As Integer
         Dim NuovoIncr As Integer
         Dim k As Integer
@@ -240,9 +240,9 @@ Partial Module CmplStr
 
     End Sub
     ''' <summary>
-    ''' Same flow as NvCrcDstr for soil loads, writing columns 1 to 3 only.
+    ''' Same flow as NuovoCaricoDistribuito for soil loads, writing columns 1 to 3 only.
     ''' </summary>
-    Sub NvCrcTerm()
+    Sub NuovoCaricoTermico()
         Dim lungh, i, i1, i2 As Integer
         Dim NuovoIncr As Integer
         Dim k As Integer
@@ -353,7 +353,7 @@ Partial Module CmplStr
     ''' Adds or redefines a concentrated force or moment along X, Y or Z. Value, name, direction and
     ''' category must all be set before the table is searched.
     ''' </summary>
-    Sub NvCrcCnctr()
+    Sub NuovoCaricoConcentrato()
         Dim lungh, i, i1, i2, i3, i4 As Integer
         Dim NuovoIncr As Integer
         Dim k As Integer
@@ -534,8 +534,8 @@ Partial Module CmplStr
     ''' <summary>
     ''' Deletes the distributed or thermal load named in TextBoxNomeCar (Button10, Button11).
     ''' </summary>
-    Sub ElmnCrc()
-        If EliminaCarico(START.PRINCIPALE.TextBoxNomeCar.Text) Then
+    Sub EliminaCarico()
+        If EliminaRigaCarichi(START.PRINCIPALE.TextBoxNomeCar.Text) Then
             START.PRINCIPALE.TextBoxNomeCar.Text = ""
             START.PRINCIPALE.TextBoxCarDis.Text = ""
             START.PRINCIPALE.TextBoxCarTer.Text = ""
@@ -545,8 +545,8 @@ Partial Module CmplStr
     ''' <summary>
     ''' Deletes the concentrated load named in TextBoxNomeCarCon (Button13).
     ''' </summary>
-    Sub ElmnCrcCntr()
-        If EliminaCarico(START.PRINCIPALE.TextBoxNomeCarCon.Text) Then
+    Sub EliminaCaricoConcentrato()
+        If EliminaRigaCarichi(START.PRINCIPALE.TextBoxNomeCarCon.Text) Then
             START.PRINCIPALE.TextBoxNomeCarCon.Text = ""
             START.PRINCIPALE.TextBoxCarCon.Text = ""
         End If
@@ -557,7 +557,7 @@ Partial Module CmplStr
     ''' 6-11 of Nodi), an element (columns 17-22 of MatriceTRePIL) or a combination uses it.
     ''' Later rows move up one place. Returns False when the load is refused.
     ''' </summary>
-    Function EliminaCarico(ByVal Nome As String) As Boolean
+    Function EliminaRigaCarichi(ByVal Nome As String) As Boolean
         Dim i, j, k As Integer
 
         If Nome = "Distr 200 kg/mq" Then

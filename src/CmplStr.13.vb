@@ -2,13 +2,13 @@ Imports System.Math
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
 Imports Autodesk.AutoCAD.EditorInput
-Partial Module CmplStr
+Partial Module CompilaStruttura
     ''' <summary>
     ''' Adds the picked point entities to Nodi as structural nodes, or redefines nodes already at
     ''' those coordinates. Nothing is written to Nodi unless all six load names and the node type
     ''' pass the checks. The drawing itself is only read.
     ''' </summary>
-    Public Sub NvNd()
+    Public Sub NuovoNodo()
 
         Dim i As Integer = 0
         Dim j As Integer
@@ -282,7 +282,7 @@ Partial Module CmplStr
                         End If
                         SpiaAggiorna = False
                         SpiaCalcolo = False
-                        SpiaClcxMATGLOBMdleMASSGlob = False
+                        SpiaCalcoloxMATGLOBModaleMASSGlob = False
                         ' Skips the append, so a redefined point never gets a second row.
                         GoTo final
                     End If
@@ -368,7 +368,7 @@ Partial Module CmplStr
                 ' These three flags are cleared after every appended or redefined node.
                 SpiaAggiorna = False
                 SpiaCalcolo = False
-                SpiaClcxMATGLOBMdleMASSGlob = False
+                SpiaCalcoloxMATGLOBModaleMASSGlob = False
 final:
             Next
         End Using

@@ -8,12 +8,12 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports xlC = Microsoft.Office.Interop.Excel
 Imports System
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
     ''' <summary>
     ''' Deletes selected nodes unless a member has an end at the same point. Skipped items are
     ''' reported once per kind, and the main window's load fields are reset.
     ''' </summary>
-    Public Sub ElmnNd()
+    Public Sub EliminaNodo()
         Dim oEd As Autodesk.AutoCAD.EditorInput.Editor = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor
         Dim oSlO As New PromptSelectionOptions
         oSlO.Keywords.Add("myFence")

@@ -1,11 +1,11 @@
 Imports System.Math
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
 
 
 
-    Public Sub AggStrGlb()
+    Public Sub AggiornaStrutturaGlobale()
         'Libera l'array globale e lo ricompone aggiornato.
 
         Dim nz, nx, nk, j, i, J2, k2, i2, j3, h, np, nz2, nk2, nd As Integer
@@ -82,10 +82,10 @@ Partial Module CmplStr
                 For j = 1 To UBound(Carichi)
                     If Nodi(nz, nk) = Carichi(j, 2) Then
                         'con la combinazione scelta e "nk" scelgo i carichi da assegnare alla Mtrx. Dei Nodi Globali
-                        For i = 1 To UBound(CLC.Combinazioni)
+                        For i = 1 To UBound(Calcolo.Combinazioni)
                             ' The combination is picked by matching the text selected in the combo
                             ' box against column 2.
-                            If START.PRINCIPALE.ComboBoxCalcCombcar.Text = CLC.Combinazioni(i, 2) Then
+                            If START.PRINCIPALE.ComboBoxCalcCombcar.Text = Calcolo.Combinazioni(i, 2) Then
                                 For i2 = 3 To 22
                                     ' Odd columns 3 to 21 of a combination row hold load IDs, each
                                     ' followed by its coefficient in the next column, so there are
@@ -94,8 +94,8 @@ Partial Module CmplStr
 
                                         'Devo vedere se il coeff. di combinaz. della corrente riga ricorre per lo stesso 'P.ID' della Combinaz.scelta
                                         'ovviamente se esiste col valore del Carico della riga corrente lo prendo per buono,altrimenti è Null
-                                        If Carichi(j, 2) = CLC.Combinazioni(i, i2) Then
-                                            fattore = CLC.Combinazioni(i, i2 + 1)
+                                        If Carichi(j, 2) = Calcolo.Combinazioni(i, i2) Then
+                                            fattore = Calcolo.Combinazioni(i, i2 + 1)
                                             ' The jump leaves both loops at the first matching
                                             ' load ID. When the chosen combination lists the ID
                                             ' nowhere, fattore is 0 and the load adds nothing.

@@ -5,7 +5,7 @@ Imports System.Math
 Imports Autodesk.AutoCAD
 Imports Microsoft.Office.Interop
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
     ''' <summary>
     ''' Fills the distributed-load and concentrated-load lists, then refreshes the combination
@@ -119,8 +119,8 @@ Partial Module CmplStr
         Next j
 
         ' Combinations are ended by an empty name in column 2, not column 1.
-        For j = 1 To UBound(CLC.Combinazioni, 1)
-            If CLC.Combinazioni(j, 2) = "" Then
+        For j = 1 To UBound(Calcolo.Combinazioni, 1)
+            If Calcolo.Combinazioni(j, 2) = "" Then
                 Ncomb = j
                 Exit For
             End If
@@ -129,8 +129,8 @@ Partial Module CmplStr
         START.PRINCIPALE.ComboBoxCalcCombcar.Items.Clear()
         ' Ncomb stays 0 when no empty row is found, so this loop then adds nothing.
         For j = 1 To Ncomb - 1
-            START.PRINCIPALE.ComboBoxCombCar.Items.Add(CLC.Combinazioni(j, 2))
-            START.PRINCIPALE.ComboBoxCalcCombcar.Items.Add(CLC.Combinazioni(j, 2))
+            START.PRINCIPALE.ComboBoxCombCar.Items.Add(Calcolo.Combinazioni(j, 2))
+            START.PRINCIPALE.ComboBoxCalcCombcar.Items.Add(Calcolo.Combinazioni(j, 2))
         Next j
 
     End Sub

@@ -1,9 +1,9 @@
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
 Imports Autodesk.AutoCAD.ApplicationServices
-Partial Public Module CmplStr
+Partial Public Module CompilaStruttura
 
-    Public Sub CapovolgiElmn()
+    Public Sub CapovolgiElemento()
         Dim PuntoIniX, PuntoIniY, PuntoIniZ, PuntoFinX, PuntoFinY, PuntoFinZ As Double
         Dim Con1Ang, Con2Ang, R, RoR, RoV, RRV, RV As Double
         Dim r1, v1, Sc, rv1 As Double

@@ -1,4 +1,4 @@
-Partial Module CmplStr
+Partial Module CompilaStruttura
     ''' <summary>
     ''' Validates the frame-element inputs on START.PRINCIPALE in a fixed order and stops at the
     ''' first failure. On failure it shows one message, in Italian when RadioButton1 is checked and
@@ -7,7 +7,7 @@ Partial Module CmplStr
     ''' rewrites some inputs: an empty rotation becomes 0, empty stiffnesses become 1, and
     ''' multipliers become 1 or are cleared depending on whether a load is chosen.
     ''' </summary>
-    Public Sub ControlloSchedaNvTrPil()
+    Public Sub ControlloSchedaNuovaTrPil()
 
         ' i serves both as the array search index and as the character position in the comma
         ' scans. It is reset before each use.

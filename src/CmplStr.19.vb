@@ -5,14 +5,14 @@ Imports System.Drawing.Printing
 Imports System.Drawing
 #End Region
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
     ''' <summary>
     ''' Validates the foundation beam tab and stops at the first failing rule, showing one message
     ''' in Italian when RadioButton1 is checked and in English otherwise. On success it may also
     ''' rewrite the multiplier boxes.
     ''' </summary>
-    Public Sub ControlloSchedaNvTRF()
+    Public Sub ControlloSchedaNuovaTRF()
         If Not IsNumeric(START.PRINCIPALE.TextBoxTRFNsudd.Text) Then
             If START.PRINCIPALE.RadioButton1.Checked Then
                 MsgBox("Inserire Nsuud come valore numerico")

@@ -4,12 +4,12 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Geometry
-Partial Module CmplStr
-    Public Sub NvTrPil()
+Partial Module CompilaStruttura
+    Public Sub NuovaTravePilastro()
         ' The flag is cleared first so a value left by an earlier run cannot stop this one. The
         ' form check sets it when it fails.
         SpiaControlloFallito = False
-        ControlloSchedaNvTrPil()
+        ControlloSchedaNuovaTrPil()
         If SpiaControlloFallito = True Then Exit Sub
 
         ' Each of the six loads below must match column 2 of some Carichi row from 1 up. The For
@@ -429,7 +429,7 @@ Partial Module CmplStr
                         ' row is written they keep their previous values.
                         SpiaAggiorna = False
                         SpiaCalcolo = False
-                        SpiaClcxMATGLOBMdleMASSGlob = False
+                        SpiaCalcoloxMATGLOBModaleMASSGlob = False
 
                         GoTo Successivo
                     End If
@@ -592,7 +592,7 @@ Partial Module CmplStr
                     r = r + 1
                     SpiaAggiorna = False
                     SpiaCalcolo = False
-                    SpiaClcxMATGLOBMdleMASSGlob = False
+                    SpiaCalcoloxMATGLOBModaleMASSGlob = False
                 End If
 Successivo:
             Next
@@ -603,7 +603,7 @@ Successivo:
         End Try
 
         ' Reached only when the command runs to the end, not after an Exit Sub or an exception.
-        CapovolgiElmn()
+        CapovolgiElemento()
     End Sub
 
 End Module

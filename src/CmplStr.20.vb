@@ -330,7 +330,7 @@ Partial Module Funzionalità
     ''' This erases everything on the six internal-force diagram layers, one for each force
     ''' component. The layers themselves are kept.
     ''' </summary>
-    Public Sub EliminaDgr()
+    Public Sub EliminaDiagrammi()
         Dim acDoc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim acCurDb As Autodesk.AutoCAD.DatabaseServices.Database
         acCurDb = acDoc.Database

@@ -102,10 +102,10 @@ Partial Module Funzionalità
 
 
             ' Azzera la variabile di agggiornamento
-            If CmplStr.SpiaAggiorna = False Then
-                ' AggStrGlb is called only when SpiaAggiorna is False, before the CmplStr arrays
+            If CompilaStruttura.SpiaAggiorna = False Then
+                ' AggiornaStrutturaGlobale is called only when SpiaAggiorna is False, before the CompilaStruttura arrays
                 ' are read.
-                CmplStr.AggStrGlb()
+                CompilaStruttura.AggiornaStrutturaGlobale()
             End If
 
             acCurDoc = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
@@ -178,19 +178,19 @@ Partial Module Funzionalità
 
             ' Inizio a contare i punti in cui mettere i carichi sulle Barre
 
-            For LCar = 1 To UBound(CmplStr.MatriceTRePIL, 1)
+            For LCar = 1 To UBound(CompilaStruttura.MatriceTRePIL, 1)
                 ' LCar stops at the first row whose column 1 is empty, so NCarBar = LCar - 1.
                 ' Worked case: if row 4 is the first empty row, 3 bars are drawn. If no row is
                 ' empty, the loop leaves LCar at UBound + 1 and every row is used.
-                If CmplStr.MatriceTRePIL(LCar, 1) = Nothing Then
+                If CompilaStruttura.MatriceTRePIL(LCar, 1) = Nothing Then
                     Exit For
                 End If
             Next
 
-            For i = 1 To UBound(CmplStr.Carichi, 1)
+            For i = 1 To UBound(CompilaStruttura.Carichi, 1)
                 ' i stops at the first load row with an empty name and is the upper bound of the
                 ' load-code searches below.
-                If CmplStr.Carichi(i, 1) = "" Then
+                If CompilaStruttura.Carichi(i, 1) = "" Then
                     Exit For
                 End If
             Next
@@ -228,18 +228,18 @@ Partial Module Funzionalità
                 For j = 1 To NCarBar
 
 
-                    Coord_X1 = CmplStr.MatriceTRePIL(j, 8)
-                    Coord_Y1 = CmplStr.MatriceTRePIL(j, 9)
-                    Coord_Z1 = CmplStr.MatriceTRePIL(j, 10)
+                    Coord_X1 = CompilaStruttura.MatriceTRePIL(j, 8)
+                    Coord_Y1 = CompilaStruttura.MatriceTRePIL(j, 9)
+                    Coord_Z1 = CompilaStruttura.MatriceTRePIL(j, 10)
 
-                    Coord_X2 = CmplStr.MatriceTRePIL(j, 11)
-                    Coord_Y2 = CmplStr.MatriceTRePIL(j, 12)
-                    Coord_Z2 = CmplStr.MatriceTRePIL(j, 13)
+                    Coord_X2 = CompilaStruttura.MatriceTRePIL(j, 11)
+                    Coord_Y2 = CompilaStruttura.MatriceTRePIL(j, 12)
+                    Coord_Z2 = CompilaStruttura.MatriceTRePIL(j, 13)
 
                     D = 3.14159265358979
                     ' RotX is in degrees, from column 28 of MatriceTRePIL. Worked case: 90
                     ' becomes about 1.5708 rad.
-                    RotX = CmplStr.MatriceTRePIL(j, 28)
+                    RotX = CompilaStruttura.MatriceTRePIL(j, 28)
 
                     'GRADi RADianti cos(Beta)           Sin(Beta)
                     'Rad =             D * Grad / 180   DlCos(Rad)=Cos_Beta DlSin(Rad)=Sin_Beta DlSin --->  Singamma_1
@@ -325,7 +325,7 @@ Partial Module Funzionalità
                         For k = 1 To i
 
                             'Verifico Codice del carico
-                            If CmplStr.MatriceTRePIL(j, 17 + i3) = CmplStr.Carichi(k, 2) Then
+                            If CompilaStruttura.MatriceTRePIL(j, 17 + i3) = CompilaStruttura.Carichi(k, 2) Then
                                 Exit For
                             End If
 
@@ -340,13 +340,13 @@ Partial Module Funzionalità
                             ' scanned. Its load codes sit in the odd columns 5 to 21, nine in all.
                             ' A match jumps to Avanti4 and is drawn, bypassing the single-load
                             ' check.
-                            For i2 = 1 To UBound(CLC.Combinazioni, 1)
+                            For i2 = 1 To UBound(Calcolo.Combinazioni, 1)
 
-                                If START.PRINCIPALE.TextBoxNomeCombCar.Text = CLC.Combinazioni(i2, 2) Then
+                                If START.PRINCIPALE.TextBoxNomeCombCar.Text = Calcolo.Combinazioni(i2, 2) Then
                                     For k2 = 5 To 21
 
                                         If k2 = 5 Or k2 = 7 Or k2 = 9 Or k2 = 11 Or k2 = 13 Or k2 = 15 Or k2 = 17 Or k2 = 19 Or k2 = 21 Then
-                                            If CmplStr.Carichi(k, 2) = CLC.Combinazioni(i2, k2) Then
+                                            If CompilaStruttura.Carichi(k, 2) = Calcolo.Combinazioni(i2, k2) Then
                                                 GoTo Avanti4
                                             End If
                                         End If
@@ -369,7 +369,7 @@ Partial Module Funzionalità
                         If START.PRINCIPALE.OptionButtonViewCarSolo.Checked = True Then
                             ' In single-load mode, every slot whose load name differs from
                             ' TextBoxNomeCar is skipped.
-                            If START.PRINCIPALE.TextBoxNomeCar.Text <> CmplStr.Carichi(k, 2) Then
+                            If START.PRINCIPALE.TextBoxNomeCar.Text <> CompilaStruttura.Carichi(k, 2) Then
                                 GoTo Avanti5
                             End If
                         End If
@@ -379,19 +379,19 @@ Avanti4:
                         ' CarXDis, CarZDis and CarXTer share the same magnitude, Item_Peso =
                         ' -(load value) * slot multiplier. The outline spans local x from 0 to
                         ' Item_DirX, taken from column 14.
-                        If Left(CmplStr.Carichi(k, 1), 7) = "CarXDis" Or _
-                            Left(CmplStr.Carichi(k, 1), 7) = "CarZDis" Or
-                            Left(CmplStr.Carichi(k, 1), 7) = "CarXTer" Then
+                        If Left(CompilaStruttura.Carichi(k, 1), 7) = "CarXDis" Or _
+                            Left(CompilaStruttura.Carichi(k, 1), 7) = "CarZDis" Or
+                            Left(CompilaStruttura.Carichi(k, 1), 7) = "CarXTer" Then
 
-                            Coord_Car = CmplStr.MatriceTRePIL(j, 31 + i3)         ' INPL3, N81G
-                            Item_Peso = -CmplStr.Carichi(k, 3) * Coord_Car              ' (Carico per metro lineare, Coord_Car)
-                            Item_DirX = CmplStr.MatriceTRePIL(j, 14)  ' IDXR
+                            Coord_Car = CompilaStruttura.MatriceTRePIL(j, 31 + i3)         ' INPL3, N81G
+                            Item_Peso = -CompilaStruttura.Carichi(k, 3) * Coord_Car              ' (Carico per metro lineare, Coord_Car)
+                            Item_DirX = CompilaStruttura.MatriceTRePIL(j, 14)  ' IDXR
 
                             ' Dimensione del carico distribuito in metri.
                             '--------------------------------------------
 
-                            If Left(CmplStr.Carichi(k, 1), 7) = "CarXDis" Or
-                                Left(CmplStr.Carichi(k, 1), 7) = "CarZDis" Then
+                            If Left(CompilaStruttura.Carichi(k, 1), 7) = "CarXDis" Or
+                                Left(CompilaStruttura.Carichi(k, 1), 7) = "CarZDis" Then
 
                                 ' This is a rectangle in the local x-z plane whose height is
                                 ' Item_Peso * Per9. Worked case: load 5, multiplier 1, scale 10
@@ -412,7 +412,7 @@ Avanti4:
                                 Car_Pun4(2) = 0
                                 Car_Pun4(3) = 0
 
-                            ElseIf Left(CmplStr.Carichi(k, 1), 7) = "CarXTer" Then
+                            ElseIf Left(CompilaStruttura.Carichi(k, 1), 7) = "CarXTer" Then
                                 ' CarXTer draws a fixed 30-unit-high band starting at midspan,
                                 ' with width Item_Peso along x and no scale applied. Worked case:
                                 ' Item_DirX 6 and Item_Peso -2 give x from 3 to 5.
@@ -469,18 +469,18 @@ Avanti4:
 
                             Next m
 
-                        ElseIf Left(CmplStr.Carichi(k, 1), 7) = "CarYDis" Then
+                        ElseIf Left(CompilaStruttura.Carichi(k, 1), 7) = "CarYDis" Then
 
                             'Giro sui Carichi per trovare quello Associato alla Barra
                             For k = 1 To i
-                                If CmplStr.MatriceTRePIL(j, 17 + i3) = CmplStr.Carichi(k, 2) Then
+                                If CompilaStruttura.MatriceTRePIL(j, 17 + i3) = CompilaStruttura.Carichi(k, 2) Then
                                     Exit For
                                 End If
                             Next
 
-                            Coord_Car = CmplStr.MatriceTRePIL(j, 31 + i3)
-                            Item_Peso = -CmplStr.Carichi(k, 3) * Coord_Car
-                            Item_DirX = CmplStr.MatriceTRePIL(j, 14)
+                            Coord_Car = CompilaStruttura.MatriceTRePIL(j, 31 + i3)
+                            Item_Peso = -CompilaStruttura.Carichi(k, 3) * Coord_Car
+                            Item_DirX = CompilaStruttura.MatriceTRePIL(j, 14)
 
                             ' CarYDis draws the rectangle in the local x-y plane instead of x-z,
                             ' with height Item_Peso * Per9 along local y.

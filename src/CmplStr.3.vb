@@ -10,12 +10,12 @@ Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.Geometry
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.EditorInput
-Partial Module CmplStr
-    Sub NvFnd()
-        ' SpiaControlloFallito is cleared first because ControlloSchedaNvTRF reports a failed form
+Partial Module CompilaStruttura
+    Sub NuovaFondazione()
+        ' SpiaControlloFallito is cleared first because ControlloSchedaNuovaTRF reports a failed form
         ' check through it, and the command stops before touching anything.
         SpiaControlloFallito = False
-        ControlloSchedaNvTRF()
+        ControlloSchedaNuovaTRF()
         If SpiaControlloFallito = True Then Exit Sub
 
         Dim i, j, k2, z1, z2, t As Integer
@@ -336,7 +336,7 @@ Continua:
                         ' keep their previous values.
                         SpiaAggiorna = False
                         SpiaCalcolo = False
-                        SpiaClcxMATGLOBMdleMASSGlob = False
+                        SpiaCalcoloxMATGLOBModaleMASSGlob = False
                         GoTo Continua2
                     End If
                 Next
@@ -434,13 +434,13 @@ Continua:
                 k2 = k2 + 1
                 SpiaAggiorna = False
                 SpiaCalcolo = False
-                SpiaClcxMATGLOBMdleMASSGlob = False
+                SpiaCalcoloxMATGLOBModaleMASSGlob = False
 Continua2:
             Next
         End Using
-        ' CapovolgiElmn runs whenever the command gets past the confirmation, even when no row was
+        ' CapovolgiElemento runs whenever the command gets past the confirmation, even when no row was
         ' written.
-        CapovolgiElmn()
+        CapovolgiElemento()
 
     End Sub
 

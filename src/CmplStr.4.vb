@@ -6,11 +6,11 @@ Imports Autodesk.AutoCAD.Geometry
 Imports System.Math
 
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
     'Per Matrice3DPIL(,)
     '*****
 
-    Sub ElmnElmnt()
+    Sub EliminaElemento()
 
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim ed As Editor = doc.Editor
@@ -99,7 +99,7 @@ Partial Module CmplStr
                             'LURE
                             SpiaAggiorna = False
                             SpiaCalcolo = False
-                            SpiaClcxMATGLOBMdleMASSGlob = False
+                            SpiaCalcoloxMATGLOBModaleMASSGlob = False
 
                             Dim bt As BlockTable = myT.GetObject(db.BlockTableId, OpenMode.ForRead)
                             btr = myT.GetObject(bt(BlockTableRecord.ModelSpace), OpenMode.ForWrite)

@@ -8,7 +8,7 @@ Imports Autodesk.AutoCAD.Geometry
 Imports VB = Microsoft.VisualBasic
 
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
     ''' <summary>
     ''' Asks the user to pick one line or point and shows the matching row of MatriceTRePIL or Nodi
     ''' on START.PRINCIPALE. When nothing matches, a message says why. All arrays are read from

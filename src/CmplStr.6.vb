@@ -1,8 +1,8 @@
-Partial Module CmplStr
+Partial Module CompilaStruttura
     ' NUOVE VARIABILI
 
 
-    Sub NvSzRtt()
+    Sub NuovaSezioneRett()
 
         Dim a, b, c As Single
         Dim area As Double

@@ -11,9 +11,9 @@ Imports System.Data.OleDb
 Imports System.String
 
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
-    Public Sub NvSzCirc()
+    Public Sub NuovaSezioneCirc()
 
         Dim Diam As Single, Area As Double
         Dim RigidezzaFlesMin As Single, RigidezzaFlesMag As Single, RigidezzaFles As Single

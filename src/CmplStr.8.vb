@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Runtime.InteropServices.Marshal
-Imports ACSM = STRUCTURA.CmplStr.DWGMANAGER
+Imports ACSM = STRUCTURA.CompilaStruttura.DWGMANAGER
 Imports Autodesk.AutoCAD.Runtime
 Imports Autodesk.AutoCAD.ApplicationServices
 Imports Autodesk.AutoCAD.DatabaseServices
@@ -11,12 +11,12 @@ Imports Autodesk.AutoCAD.Geometry
 Imports System.Drawing
 Imports System.Windows.Forms
 
-Partial Module CmplStr  'This module is shared by all the forms of the Application
+Partial Module CompilaStruttura  'This module is shared by all the forms of the Application
 
 #Region "CREAZIONE NUOVA SEZIONE DI INPUT dalla finestra DATI SEZ."
     'SEZIONE CIRCOLARE
     'RIEMPIE SEZIONI DI INPUT dialogo TUBI Sagomati e poi fa il Ridisegno della sezione attiva
-    Public Sub NvSzTubCirc()
+    Public Sub NuovaSezioneTubCirc()
         If START.PRINCIPALE.TextBoxNomeSezTubCirc.Text = "" Then
             MsgBox("Immettere un Nome per la sezione")
             Exit Sub
@@ -146,7 +146,7 @@ Partial Module CmplStr  'This module is shared by all the forms of the Applicati
         Call AggiornaPerSezioni()
     End Sub
     'SEZIONI HEB o HBLUS
-    Public Sub NvSzIHC()
+    Public Sub NuovaSezioneIHC()
         Dim Ba, Ha, Jxa, Jya, Jza As Single
         Dim Aa As Double
         Dim dx As Single

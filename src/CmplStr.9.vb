@@ -1,5 +1,5 @@
-Partial Module CmplStr
-    Public Sub NvSzT()
+Partial Module CompilaStruttura
+    Public Sub NuovaSezioneT()
         If PRINCIPALE.TextBoxNomeSezT.Text = "" Then
             MsgBox("Immettere un Nome per la sezione")
             Exit Sub

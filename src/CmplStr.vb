@@ -4,7 +4,7 @@ Imports Microsoft.Office.Interop.Excel
 Imports Microsoft.VisualBasic.DateAndTime
 Imports Microsoft.VisualBasic.FileIO
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 #Region "INIZIALISAZIONE VARIABILI GLOBALI"
     ''' <summary>
     ''' Bounds are upper indices, so this is 1001 rows by 51 columns of Object values.

@@ -9,10 +9,10 @@ Imports Autodesk.AutoCAD.Geometry
 Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.Runtime
 
-Partial Module CmplStr
+Partial Module CompilaStruttura
 
     '-------------------------------------------------- CREA NUOVA SEZIONE TUBOLARE RETTANGOLARE
-    Sub NvSzTubRtt()
+    Sub NuovaSezioneTubRett()
 
         Dim Area As Double, SpessoreMedio As Single
         Dim i, j, N As Integer

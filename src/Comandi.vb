@@ -24,8 +24,8 @@ Partial Module Funzionalità
         Dim i As Integer
 
         ' Column 3 gives the outer diameter and column 9 the wall thickness, both read as Single.
-        Spessore = CmplStr.Sezioni(k, 3)
-        SpessoreParete = CmplStr.Sezioni(k, 9)
+        Spessore = CompilaStruttura.Sezioni(k, 3)
+        SpessoreParete = CompilaStruttura.Sezioni(k, 9)
         ' Spessore is the outer diameter, so this is the outer radius. For example, a diameter of
         ' 100 and a wall of 5 give raggio = 50 and raggio_ant = 45.
         raggio = Spessore / 2

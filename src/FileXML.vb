@@ -13,7 +13,7 @@ Module FileXML
         ' While SpiaAggiorna is False the user only gets a message and the file is left untouched.
         ' ApriFileXML sets this flag to False, so a freshly loaded model cannot be saved until it
         ' is updated again.
-        If CmplStr.SpiaAggiorna = False Then
+        If CompilaStruttura.SpiaAggiorna = False Then
             If PRINCIPALE.RadioButton1.Checked = True Then
                 MsgBox(" aggiornare la Struttura da salvare.")
             Else
@@ -21,7 +21,7 @@ Module FileXML
             End If
         Else
             ' This is a warning only. Execution falls through to the save below either way.
-            If CmplStr.SpiaElementoCapovolto Then
+            If CompilaStruttura.SpiaElementoCapovolto Then
                 If PRINCIPALE.RadioButton1.Checked = True Then
                     MsgBox(" Uno o più elementi verticali nel modello DWG sono stati ridisegnati. " & vbCrLf & " Si consiglia di salvare il file DWG per mantenere coerente il file XML che si sta salvando.")
                 Else
@@ -381,8 +381,8 @@ ProssimoCarico:
 
             'Trovo l'indice di riga dell'ultimo elemento utile
             Dim conCombinazioni As Integer
-            For conCombinazioni = 1 To UBound(CLC.Combinazioni, 1)
-                If CLC.Combinazioni(conCombinazioni, 1) = Nothing Then Exit For
+            For conCombinazioni = 1 To UBound(Calcolo.Combinazioni, 1)
+                If Calcolo.Combinazioni(conCombinazioni, 1) = Nothing Then Exit For
             Next conCombinazioni
 
             ' This buffer has 23 slots for 23 columns: PrimaColonna, Combinazione, NomePers. and
@@ -391,7 +391,7 @@ ProssimoCarico:
             For A = 0 To conCombinazioni - 1
                 If A = 0 Then GoTo ProssimaCombinazione
                 For B = 0 To 22
-                    H(B) = CLC.Combinazioni(A, B)
+                    H(B) = Calcolo.Combinazioni(A, B)
                 Next B
 ProssimaCombinazione:
                 MyDataSet.Tables("TbCombinazioniCarichi").Rows.Add(H)
@@ -413,49 +413,49 @@ ProssimaCombinazione:
 
         Dim I, J, A, B As Integer
 
-        '' Dimensionamento Array CmplStr.Nodi prima di lettura File XML
+        '' Dimensionamento Array CompilaStruttura.Nodi prima di lettura File XML
         For I = 1 To UBound(Nodi, 1)
             ' Only rows 1..UBound are cleared, and only columns 0..20. NodiGlob is cleared with
             ' the bounds of Nodi, so it must have at least as many rows as Nodi and at least 21
             ' columns. Columns 3-5 of Nodi get back the 0.00105 that StartForm seeds, so a free
             ' row does not match a point at the origin.
             For J = 0 To 20
-                CmplStr.Nodi(I, J) = Nothing
-                If J = 3 Or J = 4 Or J = 5 Then CmplStr.Nodi(I, J) = 0.00105
-                CmplStr.NodiGlob(I, J) = Nothing
+                CompilaStruttura.Nodi(I, J) = Nothing
+                If J = 3 Or J = 4 Or J = 5 Then CompilaStruttura.Nodi(I, J) = 0.00105
+                CompilaStruttura.NodiGlob(I, J) = Nothing
             Next 'J
         Next 'i
 
-        '' Dimensionamento CmplStr.MatriceTRePIL prima di lettura Matrice
+        '' Dimensionamento CompilaStruttura.MatriceTRePIL prima di lettura Matrice
         For I = 1 To UBound(MatriceTRePIL, 1)
             ' MatriceElementiGlob is cleared with the bounds of MatriceTRePIL, so it must be at
             ' least that large (rows by 51 columns).
             For J = 0 To 50
 
-                CmplStr.MatriceTRePIL(I, J) = Nothing
-                CmplStr.MatriceElementiGlob(I, J) = Nothing
+                CompilaStruttura.MatriceTRePIL(I, J) = Nothing
+                CompilaStruttura.MatriceElementiGlob(I, J) = Nothing
 
             Next 'j
         Next 'i
 
 
-        '' Dimensionamento CmplStr.Sezioni+Materiali+Carichi prima di lettura File XML
+        '' Dimensionamento CompilaStruttura.Sezioni+Materiali+Carichi prima di lettura File XML
         For I = 1 To UBound(Sezioni, 1)
             ' Materiali and Carichi are cleared with the row count of Sezioni, so both must have
             ' at least as many rows and at least 21 columns.
             For J = 0 To 20
-                CmplStr.Sezioni(I, J) = Nothing
-                CmplStr.Materiali(I, J) = Nothing
-                CmplStr.Carichi(I, J) = Nothing
+                CompilaStruttura.Sezioni(I, J) = Nothing
+                CompilaStruttura.Materiali(I, J) = Nothing
+                CompilaStruttura.Carichi(I, J) = Nothing
 
             Next 'J
         Next 'i
 
-        '' Dimensionamento Array CLC.Combinazioni prima di lettura File XML
-        For I = 1 To UBound(CLC.Combinazioni, 1)
+        '' Dimensionamento Array Calcolo.Combinazioni prima di lettura File XML
+        For I = 1 To UBound(Calcolo.Combinazioni, 1)
 
             For J = 0 To 22
-                CLC.Combinazioni(I, J) = Nothing
+                Calcolo.Combinazioni(I, J) = Nothing
             Next 'J
         Next 'i
 
@@ -683,28 +683,28 @@ ProssimaCombinazione:
                 If B = 1 Or B = 4 Or B = 6 Then
                     ' Indice, Indice_i and Indice_k are converted to Integer, so these cells must
                     ' hold integral text. An empty or non-numeric cell throws.
-                    CmplStr.MatriceTRePIL(A, B) = CInt(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
+                    CompilaStruttura.MatriceTRePIL(A, B) = CInt(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
                 ElseIf B = 28 Then ' trave e pilastro di solaio
                     ' This reverses the save rule for column 28: "////" becomes 0.0, and any other
                     ' text must parse as a Double.
                     If MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B) = "////" Then
-                        CmplStr.MatriceTRePIL(A, B) = 0.0
+                        CompilaStruttura.MatriceTRePIL(A, B) = 0.0
                     Else
-                        CmplStr.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
+                        CompilaStruttura.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
                     End If
                 ElseIf B = 29 Then   'arco
                     ' For columns 29 and 30, "////" becomes Nothing. Any other value must be
                     ' numeric text, or CDbl throws.
                     If MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B) = "////" Then
-                        CmplStr.MatriceTRePIL(A, B) = Nothing
+                        CompilaStruttura.MatriceTRePIL(A, B) = Nothing
                     Else
-                        CmplStr.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
+                        CompilaStruttura.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
                     End If
                 ElseIf B = 30 Then 'trave di angolo
                     If MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B) = "////" Then
-                        CmplStr.MatriceTRePIL(A, B) = Nothing
+                        CompilaStruttura.MatriceTRePIL(A, B) = Nothing
                     Else
-                        CmplStr.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
+                        CompilaStruttura.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
                     End If
                 ElseIf B = 8 Or B = 9 Or B = 10 Or B = 11 Or B = 12 Or B = 13 Or
                 B = 14 Or B = 31 Or B = 32 Or B = 33 Or B = 34 Or
@@ -714,14 +714,14 @@ ProssimaCombinazione:
                     ' "/" marks a value that was zero or empty on save. Either way it comes back
                     ' as 0.0, so the save–load round trip turns Nothing into 0.
                     If MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B) = "/" Then
-                        CmplStr.MatriceTRePIL(A, B) = CDbl(0)
+                        CompilaStruttura.MatriceTRePIL(A, B) = CDbl(0)
                     Else
-                        CmplStr.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
+                        CompilaStruttura.MatriceTRePIL(A, B) = CDbl(MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B))
                     End If
                 Else
                     ' The remaining columns are stored as the strings read from the file, not as
                     ' numbers.
-                    CmplStr.MatriceTRePIL(A, B) = MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B)
+                    CompilaStruttura.MatriceTRePIL(A, B) = MyDataSet.Tables("TbMatriceTRePil").Rows(A).Item(B)
 
                 End If
 
@@ -735,26 +735,26 @@ ProssimoTrePil:
             ' below.
             For B = 1 To MyDataSet.Tables("TbNodi").Columns.Count - 1
                 If B = 1 Then
-                    CmplStr.Nodi(A, B) = CInt(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
+                    CompilaStruttura.Nodi(A, B) = CInt(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
                 ElseIf B = 20 Or B = 21 Or B = 22 Or B = 23 Or B = 24 Or
                 B = 25 Then
                     ' SvincSpostX..SvincRotazZ come back as Integer. For example, "1" becomes 1
                     ' and "/" becomes 0. A non-integral text throws or rounds through CInt.
                     If MyDataSet.Tables("TbNodi").Rows(A).Item(B) = "/" Then
-                        CmplStr.Nodi(A, B) = CInt(0)
+                        CompilaStruttura.Nodi(A, B) = CInt(0)
                     Else
-                        CmplStr.Nodi(A, B) = CInt(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
+                        CompilaStruttura.Nodi(A, B) = CInt(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
                     End If
                 ElseIf B = 3 Or B = 4 Or B = 5 Or B = 12 Or
                 B = 13 Or B = 14 Or B = 15 Or B = 16 Or B = 17 Then
                     ' Coordinates and SomCx..SomMz come back as Double, with "/" restored as 0.0.
                     If MyDataSet.Tables("TbNodi").Rows(A).Item(B) = "/" Then
-                        CmplStr.Nodi(A, B) = CDbl(0)
+                        CompilaStruttura.Nodi(A, B) = CDbl(0)
                     Else
-                        CmplStr.Nodi(A, B) = CDbl(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
+                        CompilaStruttura.Nodi(A, B) = CDbl(MyDataSet.Tables("TbNodi").Rows(A).Item(B))
                     End If
                 Else
-                    CmplStr.Nodi(A, B) = MyDataSet.Tables("TbNodi").Rows(A).Item(B)
+                    CompilaStruttura.Nodi(A, B) = MyDataSet.Tables("TbNodi").Rows(A).Item(B)
 
                 End If
 
@@ -773,13 +773,13 @@ ProssimoNodo:
                     ' decimals: 12.3456 becomes 12.35 and 0.004 becomes 0, so finer values are
                     ' lost on every load.
                     If MyDataSet.Tables("TbSezioni").Rows(A).Item(B) = "////" Then
-                        CmplStr.Sezioni(A, B) = MyDataSet.Tables("TbSezioni").Rows(A).Item(B)
+                        CompilaStruttura.Sezioni(A, B) = MyDataSet.Tables("TbSezioni").Rows(A).Item(B)
                     Else
-                        CmplStr.Sezioni(A, B) = Math.Round(CDbl(MyDataSet.Tables("TbSezioni").Rows(A).Item(B)), 2)
+                        CompilaStruttura.Sezioni(A, B) = Math.Round(CDbl(MyDataSet.Tables("TbSezioni").Rows(A).Item(B)), 2)
                     End If
 
                 Else
-                    CmplStr.Sezioni(A, B) = MyDataSet.Tables("TbSezioni").Rows(A).Item(B)
+                    CompilaStruttura.Sezioni(A, B) = MyDataSet.Tables("TbSezioni").Rows(A).Item(B)
                 End If
 
             Next B
@@ -793,7 +793,7 @@ ProssimaSezione:
 
                 ' Materials and loads are stored as the strings read from the file, with no
                 ' conversion.
-                CmplStr.Materiali(A, B) = MyDataSet.Tables("TbMateriali").Rows(A).Item(B)
+                CompilaStruttura.Materiali(A, B) = MyDataSet.Tables("TbMateriali").Rows(A).Item(B)
             Next B
 ProssimoMateriale:
         Next A
@@ -803,7 +803,7 @@ ProssimoMateriale:
             If A = 0 Then GoTo ProssimoCarico
             For B = 1 To MyDataSet.Tables("TbCarichi").Columns.Count - 1
 
-                CmplStr.Carichi(A, B) = MyDataSet.Tables("TbCarichi").Rows(A).Item(B)
+                CompilaStruttura.Carichi(A, B) = MyDataSet.Tables("TbCarichi").Rows(A).Item(B)
             Next B
 ProssimoCarico:
         Next A
@@ -819,15 +819,15 @@ ProssimoCarico:
                     ' This test reads the load cell of the same row, which was already set from
                     ' the file because B rises. The factor is converted with CDbl only when that
                     ' load cell is not "/". Otherwise it is kept as read and need not be numeric.
-                    If CLC.Combinazioni(A, (B - 1)) <> "/" Then
-                        CLC.Combinazioni(A, (B)) = CDbl(MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B))
+                    If Calcolo.Combinazioni(A, (B - 1)) <> "/" Then
+                        Calcolo.Combinazioni(A, (B)) = CDbl(MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B))
                     Else
-                        CLC.Combinazioni(A, (B)) = (MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B))
+                        Calcolo.Combinazioni(A, (B)) = (MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B))
 
                     End If
 
                 Else
-                    CLC.Combinazioni(A, (B)) = MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B)
+                    Calcolo.Combinazioni(A, (B)) = MyDataSet.Tables("TbCombinazioniCarichi").Rows(A).Item(B)
 
                 End If
 
@@ -843,8 +843,8 @@ ProssimaCombinazione:
         InizializzaControllieVariabiliForm()
         ' With SpiaAggiorna False, CreaFileXML refuses to save until the structure is updated
         ' again.
-        CmplStr.SpiaAggiorna = False
-        CmplStr.SpiaCalcolo = False
+        CompilaStruttura.SpiaAggiorna = False
+        CompilaStruttura.SpiaCalcolo = False
         If PRINCIPALE.RadioButton1.Checked = True Then
             MsgBox("Struttura Importata")
         Else

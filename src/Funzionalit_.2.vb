@@ -1,7 +1,7 @@
 Imports Autodesk.AutoCAD.ApplicationServices.Core.Application
 Imports Autodesk.AutoCAD.ApplicationServices
 
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 Imports Autodesk.AutoCAD.Runtime
 Imports Autodesk.AutoCAD.EditorInput
 Imports Autodesk.AutoCAD.DatabaseServices
@@ -16,7 +16,7 @@ Partial Module Funzionalità
 
         ' Drawing only runs when the structure is flagged as updated and the first element row is
         ' filled.
-        If SpiaAggiorna = False Or CmplStr.MatriceElementiGlob(1, 1) = Nothing Then
+        If SpiaAggiorna = False Or CompilaStruttura.MatriceElementiGlob(1, 1) = Nothing Then
             MsgBox("Bisogna aggiornare la struttura")
         Else
 
@@ -219,7 +219,7 @@ Partial Module Funzionalità
 
                 ElseIf Left(Sezioni(cS, 1), 5) = "TUBOR" Then
 
-                    CreaElementoTubRtt(NXI, NYI, NZI, NXF, NYF, NZF, MatriceRotazioneInv, MatriceRotazione, cS, acCurDb)
+                    CreaElementoTubRett(NXI, NYI, NZI, NXF, NYF, NZF, MatriceRotazioneInv, MatriceRotazione, cS, acCurDb)
 
                 ElseIf Left(Sezioni(cS, 1), 2) = "CI" Then
 

@@ -3,7 +3,7 @@ Imports Autodesk.AutoCAD.Geometry
 Partial Module Funzionalità
 
 
-    Public Sub CreaElementoTubRtt(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, ByVal k As Integer, ByVal acCurDb As Database)
+    Public Sub CreaElementoTubRett(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, ByVal k As Integer, ByVal acCurDb As Database)
 
 
         Dim BTrec As BlockTableRecord
@@ -14,10 +14,10 @@ Partial Module Funzionalità
         ' Section values are narrowed to Single here before the vertices are computed.
         Dim a, b, c, d, spess, spesss As Single
 
-        c = CmplStr.Sezioni(k, 3)
-        a = CmplStr.Sezioni(k, 4)
-        spesss = CmplStr.Sezioni(k, 9)
-        spess = CmplStr.Sezioni(k, 10)
+        c = CompilaStruttura.Sezioni(k, 3)
+        a = CompilaStruttura.Sezioni(k, 4)
+        spesss = CompilaStruttura.Sezioni(k, 9)
+        spess = CompilaStruttura.Sezioni(k, 10)
         ' The inner size along local 2 subtracts column 10 twice, and along local 3 it subtracts
         ' column 9 twice. For example, c = 200 and spess = 10 give d = 180.
         d = c - (2 * spess)

@@ -25,10 +25,10 @@ Partial Module Funzionalità
         Dim aa1(3), aa2(3), aa3(3), aa4(3), aa5(3), aa6(3), aa7(3), aa8(3), aa9(3) As Double
 
         '*************************libreria funzioni**********************
-        Dim cmplL As Single = CmplStr.Sezioni(k, 3)
-        Dim cmplH As Single = CmplStr.Sezioni(k, 4)
-        Dim cmplSf As Single = CmplStr.Sezioni(k, 9)
-        Dim cmplBf As Single = CmplStr.Sezioni(k, 10)
+        Dim cmplL As Single = CompilaStruttura.Sezioni(k, 3)
+        Dim cmplH As Single = CompilaStruttura.Sezioni(k, 4)
+        Dim cmplSf As Single = CompilaStruttura.Sezioni(k, 9)
+        Dim cmplBf As Single = CompilaStruttura.Sezioni(k, 10)
         ' Area is the full L x H rectangle minus the two voids beside the web. For example, L=100,
         ' H=50, Sf=10, Bf=20 gives 5000 - 40*80 = 1800.
         Dim area As Double = cmplL * cmplH - (cmplH - cmplSf) * (cmplL - cmplBf)
@@ -193,18 +193,18 @@ Partial Module Funzionalità
     ''' <summary>
     ''' Sweeps an L section along the element, as CreaElementoT does for a T. Column 3 is the
     ''' horizontal leg, column 4 the height, column 9 the thickness of the horizontal leg and
-    ''' column 10 that of the vertical leg, as NvSzL stores them.
+    ''' column 10 that of the vertical leg, as NuovaSezioneL stores them.
     ''' </summary>
     Public Sub CreaElementoL(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, _
                              ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, _
                              ByVal k As Integer, ByVal acCurDb As Database)
 
-        Dim cmplB As Double = CmplStr.Sezioni(k, 3)
-        Dim cmplH As Double = CmplStr.Sezioni(k, 4)
-        Dim cmplSb As Double = CmplStr.Sezioni(k, 9)
-        Dim cmplSh As Double = CmplStr.Sezioni(k, 10)
+        Dim cmplB As Double = CompilaStruttura.Sezioni(k, 3)
+        Dim cmplH As Double = CompilaStruttura.Sezioni(k, 4)
+        Dim cmplSb As Double = CompilaStruttura.Sezioni(k, 9)
+        Dim cmplSh As Double = CompilaStruttura.Sezioni(k, 10)
         ' Centroid from the outer faces of the vertical leg (yG) and of the horizontal leg (zG),
-        ' as in NvSzL.
+        ' as in NuovaSezioneL.
         Dim area As Double = cmplB * cmplH - (cmplH - cmplSb) * (cmplB - cmplSh)
         Dim yG As Double = (cmplSb * cmplB ^ 2 / 2 + (cmplH - cmplSb) * cmplSh ^ 2 / 2) / area
         Dim zG As Double = (cmplSh * cmplH ^ 2 / 2 + (cmplB - cmplSh) * cmplSb ^ 2 / 2) / area

@@ -22,13 +22,13 @@ Partial Module Funzionalità
         Dim PSez1(3), PSez2(3), PSez3(3), PSez4(3), PSez5(3), PSez6(3), PSez7(3), PSez8(3), PSez9(3), PSez10(3), PSez11(3), PSez12(3), PSez13(3) As Double
 
         'DIMENSIONI DELLA SEZIONE
-        Bfw = CSng(CmplStr.Sezioni(k, 3))
+        Bfw = CSng(CompilaStruttura.Sezioni(k, 3))
         ' Columns 3 to 6 of the section row are read as flange width, total height, flange
         ' thickness and web thickness. They must be read before the loop below reuses k as a
         ' counter.
-        Phw = CSng(CmplStr.Sezioni(k, 4))
-        Dim tfFil As Single = CSng(CmplStr.Sezioni(k, 5))
-        Dim twFil As Single = CSng(CmplStr.Sezioni(k, 6))
+        Phw = CSng(CompilaStruttura.Sezioni(k, 4))
+        Dim tfFil As Single = CSng(CompilaStruttura.Sezioni(k, 5))
+        Dim twFil As Single = CSng(CompilaStruttura.Sezioni(k, 6))
 
         'PUNTI DEL PROFILO NEL RIFERIMENTO LOCALE
         ySez1(1) = 0

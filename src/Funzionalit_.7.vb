@@ -12,11 +12,11 @@ Partial Module Funzionalità
    Public Sub CreaElemento3DUPN(ByVal Xi As Double, ByVal Yi As Double, ByVal Zi As Double, ByVal Xk As Double, ByVal Yk As Double, ByVal Zk As Double, ByVal LAMBDA As Object, ByVal LAMBDATRASP As Object, ByVal k As Integer, ByVal acCurDb As Object)
       Dim B As Single
       Dim H As Single
-      H = CmplStr.Sezioni(k, 3)
-      B = CmplStr.Sezioni(k, 4)
-      Dim bf As Single = CmplStr.Sezioni(k, 5)
-      Dim bw As Single = CmplStr.Sezioni(k, 6)
-      Dim tw As Single = CmplStr.Sezioni(k, 15)
+      H = CompilaStruttura.Sezioni(k, 3)
+      B = CompilaStruttura.Sezioni(k, 4)
+      Dim bf As Single = CompilaStruttura.Sezioni(k, 5)
+      Dim bw As Single = CompilaStruttura.Sezioni(k, 6)
+      Dim tw As Single = CompilaStruttura.Sezioni(k, 15)
       Dim Vloc2(3) As Double
       Dim Vloc3(3) As Double
       Dim Vloc4(3) As Double

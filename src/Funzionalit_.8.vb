@@ -32,9 +32,9 @@ Partial Module Funzionalità
         Dim app, diam As Single
 
         'diametro sezione cilindrica modello 3D
-        diam = CmplStr.Sezioni(k, 3)
+        diam = CompilaStruttura.Sezioni(k, 3)
 
-        ' Radius taken from column 3 of row k of CmplStr.Sezioni. For example, diam = 0.3 gives
+        ' Radius taken from column 3 of row k of CompilaStruttura.Sezioni. For example, diam = 0.3 gives
         ' app = 0.15.
         app = diam / 2 'raggio sezione cilindrica modello 3D
 

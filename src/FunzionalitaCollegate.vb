@@ -36,7 +36,7 @@ Partial Module Funzionalità
         Dim TrovaFineFoglioSollecitazioni As Integer
         ' Row 0 holds headers, so an empty row 1 means no data. Either table being empty stops the
         ' export before Excel is started.
-        Dim SoloVuoto As Boolean = CmplStr.MatriceTRePIL(1, 1) = Nothing Or CmplStr.Nodi(1, 1) = Nothing
+        Dim SoloVuoto As Boolean = CompilaStruttura.MatriceTRePIL(1, 1) = Nothing Or CompilaStruttura.Nodi(1, 1) = Nothing
         If SoloVuoto = True Then
             MsgBox("Nessuna struttura da esportare")
             Exit Sub
@@ -44,41 +44,41 @@ Partial Module Funzionalità
         ' Each scan stops at the first row whose column 1 is empty. It ends on UBound+1 when no
         ' row is empty, so rows 1 to the result minus 1 are the filled ones. For example, with
         ' rows 1 to 4 filled the scan stops at 5 and four rows are exported.
-        For TrovaFineFoglioNodi = 1 To UBound(CmplStr.Nodi, 1)
-            If CmplStr.Nodi(TrovaFineFoglioNodi, 1) = Nothing Then
+        For TrovaFineFoglioNodi = 1 To UBound(CompilaStruttura.Nodi, 1)
+            If CompilaStruttura.Nodi(TrovaFineFoglioNodi, 1) = Nothing Then
                 Exit For
             End If
         Next
-        For TrovaFineFoglioTrePil = 1 To UBound(CmplStr.MatriceTRePIL, 1)
-            If CmplStr.MatriceTRePIL(TrovaFineFoglioTrePil, 1) = Nothing Then
+        For TrovaFineFoglioTrePil = 1 To UBound(CompilaStruttura.MatriceTRePIL, 1)
+            If CompilaStruttura.MatriceTRePIL(TrovaFineFoglioTrePil, 1) = Nothing Then
                 Exit For
             End If
         Next
 
-        For TrovaFineFoglioGlob = 1 To UBound(CmplStr.MatriceElementiGlob, 1)
-            If CmplStr.MatriceElementiGlob(TrovaFineFoglioGlob, 1) = Nothing Then
+        For TrovaFineFoglioGlob = 1 To UBound(CompilaStruttura.MatriceElementiGlob, 1)
+            If CompilaStruttura.MatriceElementiGlob(TrovaFineFoglioGlob, 1) = Nothing Then
                 Exit For
             End If
         Next
         Dim FinefoglioGlob As Integer
         FinefoglioGlob = TrovaFineFoglioGlob - 1
-        For TrovaFineFoglioMateriali = 1 To UBound(CmplStr.Materiali, 1)
-            If CmplStr.Materiali(TrovaFineFoglioMateriali, 1) = Nothing Then
+        For TrovaFineFoglioMateriali = 1 To UBound(CompilaStruttura.Materiali, 1)
+            If CompilaStruttura.Materiali(TrovaFineFoglioMateriali, 1) = Nothing Then
                 Exit For
             End If
         Next
-        For TrovaFineFoglioSezioni = 1 To UBound(CmplStr.Sezioni, 1)
-            If CmplStr.Sezioni(TrovaFineFoglioSezioni, 1) = Nothing Then
+        For TrovaFineFoglioSezioni = 1 To UBound(CompilaStruttura.Sezioni, 1)
+            If CompilaStruttura.Sezioni(TrovaFineFoglioSezioni, 1) = Nothing Then
                 Exit For
             End If
         Next
-        For TrovaFineFoglioCarichi = 1 To UBound(CmplStr.Carichi, 1)
-            If CmplStr.Carichi(TrovaFineFoglioCarichi, 1) = Nothing Then
+        For TrovaFineFoglioCarichi = 1 To UBound(CompilaStruttura.Carichi, 1)
+            If CompilaStruttura.Carichi(TrovaFineFoglioCarichi, 1) = Nothing Then
                 Exit For
             End If
         Next
-        For TrovaFineFoglioSollecitazioni = 1 To UBound(CLC.Combinazioni, 1)
-            If CLC.Combinazioni(TrovaFineFoglioSollecitazioni, 1) = Nothing Then
+        For TrovaFineFoglioSollecitazioni = 1 To UBound(Calcolo.Combinazioni, 1)
+            If Calcolo.Combinazioni(TrovaFineFoglioSollecitazioni, 1) = Nothing Then
                 Exit For
             End If
         Next
@@ -101,86 +101,86 @@ Partial Module Funzionalità
         For j = 1 To 30
             ' Header cells starting with "Vuoto" stay blank. Data rows below are still copied in
             ' all columns.
-            If Left(CmplStr.Nodi(0, j), 5) = "Vuoto" Then
+            If Left(CompilaStruttura.Nodi(0, j), 5) = "Vuoto" Then
             Else
-                Foglio1.Cells(1, j) = CmplStr.Nodi(0, j)
+                Foglio1.Cells(1, j) = CompilaStruttura.Nodi(0, j)
             End If
         Next
         For i = 1 To TrovaFineFoglioNodi - 1
             For j = 1 To 30
-                Foglio1.Cells(i + 1, j) = CmplStr.Nodi(i, j)
+                Foglio1.Cells(i + 1, j) = CompilaStruttura.Nodi(i, j)
             Next
         Next
         For j = 1 To 50
-            If Left(CmplStr.MatriceTRePIL(0, j), 5) = "Vuoto" Then
+            If Left(CompilaStruttura.MatriceTRePIL(0, j), 5) = "Vuoto" Then
             Else
-                Foglio2.Cells(1, j) = CmplStr.MatriceTRePIL(0, j)
+                Foglio2.Cells(1, j) = CompilaStruttura.MatriceTRePIL(0, j)
             End If
         Next
         For i = 1 To TrovaFineFoglioTrePil - 1
             For j = 1 To 50
-                Foglio2.Cells(i + 1, j) = CmplStr.MatriceTRePIL(i, j)
+                Foglio2.Cells(i + 1, j) = CompilaStruttura.MatriceTRePIL(i, j)
             Next
             ' Columns 41 to 43 hold the restraint flags of the first end. All 1 writes a fixed
             ' label and all 0 a hinge label; any mix counts as partial. This overwrites column 5,
             ' which the loop above already filled.
-            If CmplStr.MatriceTRePIL(i, 41) = 1 And CmplStr.MatriceTRePIL(i, 42) = 1 And CmplStr.MatriceTRePIL(i, 43) = 1 Then Foglio2.Cells(i + 1, 5) = "Incastro XYZ" : GoTo Eseguito
-            If CmplStr.MatriceTRePIL(i, 41) = 0 And CmplStr.MatriceTRePIL(i, 42) = 0 And CmplStr.MatriceTRePIL(i, 43) = 0 Then Foglio2.Cells(i + 1, 5) = "Cerniera XYZ" : GoTo Eseguito
+            If CompilaStruttura.MatriceTRePIL(i, 41) = 1 And CompilaStruttura.MatriceTRePIL(i, 42) = 1 And CompilaStruttura.MatriceTRePIL(i, 43) = 1 Then Foglio2.Cells(i + 1, 5) = "Incastro XYZ" : GoTo Eseguito
+            If CompilaStruttura.MatriceTRePIL(i, 41) = 0 And CompilaStruttura.MatriceTRePIL(i, 42) = 0 And CompilaStruttura.MatriceTRePIL(i, 43) = 0 Then Foglio2.Cells(i + 1, 5) = "Cerniera XYZ" : GoTo Eseguito
             Foglio2.Cells(i + 1, 5) = "Parz Incastro"
 eseguito:
             ' The second end works the same way, using flags 44 to 46 and writing to column 7.
-            If CmplStr.MatriceTRePIL(i, 44) = 1 And CmplStr.MatriceTRePIL(i, 45) = 1 And CmplStr.MatriceTRePIL(i, 46) = 1 Then Foglio2.Cells(i + 1, 7) = "Incastro XYZ" : GoTo Eseguito2
-            If CmplStr.MatriceTRePIL(i, 44) = 0 And CmplStr.MatriceTRePIL(i, 45) = 0 And CmplStr.MatriceTRePIL(i, 46) = 0 Then Foglio2.Cells(i + 1, 7) = "Cerniera XYZ" : GoTo Eseguito2
+            If CompilaStruttura.MatriceTRePIL(i, 44) = 1 And CompilaStruttura.MatriceTRePIL(i, 45) = 1 And CompilaStruttura.MatriceTRePIL(i, 46) = 1 Then Foglio2.Cells(i + 1, 7) = "Incastro XYZ" : GoTo Eseguito2
+            If CompilaStruttura.MatriceTRePIL(i, 44) = 0 And CompilaStruttura.MatriceTRePIL(i, 45) = 0 And CompilaStruttura.MatriceTRePIL(i, 46) = 0 Then Foglio2.Cells(i + 1, 7) = "Cerniera XYZ" : GoTo Eseguito2
             Foglio2.Cells(i + 1, 7) = "Parz Incastro"
 eseguito2:
         Next
         For j = 1 To 20
-            If Left(CmplStr.Sezioni(0, j), 5) = "Vuoto" Then
+            If Left(CompilaStruttura.Sezioni(0, j), 5) = "Vuoto" Then
             Else
-                Foglio3.Cells(1, j) = CmplStr.Sezioni(0, j)
+                Foglio3.Cells(1, j) = CompilaStruttura.Sezioni(0, j)
             End If
         Next
         For i = 1 To TrovaFineFoglioSezioni - 1
             For j = 1 To 20
-                Foglio3.Cells(i + 1, j) = CmplStr.Sezioni(i, j)
+                Foglio3.Cells(i + 1, j) = CompilaStruttura.Sezioni(i, j)
             Next
         Next
         For j = 1 To 20
-            If Left(CmplStr.Materiali(0, j), 5) = "Vuoto" Then
+            If Left(CompilaStruttura.Materiali(0, j), 5) = "Vuoto" Then
             Else
-                Foglio4.Cells(1, j) = CmplStr.Materiali(0, j)
+                Foglio4.Cells(1, j) = CompilaStruttura.Materiali(0, j)
             End If
         Next
 
         For i = 1 To TrovaFineFoglioMateriali - 1
             For j = 1 To 20
-                Foglio4.Cells(i + 1, j) = CmplStr.Materiali(i, j)
+                Foglio4.Cells(i + 1, j) = CompilaStruttura.Materiali(i, j)
             Next
         Next
         For j = 1 To 20
-            If Left(CmplStr.Carichi(0, j), 5) = "Vuoto" Then
+            If Left(CompilaStruttura.Carichi(0, j), 5) = "Vuoto" Then
             Else
-                Foglio5.Cells(1, j) = CmplStr.Carichi(0, j)
+                Foglio5.Cells(1, j) = CompilaStruttura.Carichi(0, j)
             End If
         Next
         For i = 1 To TrovaFineFoglioCarichi - 1
             For j = 1 To 20
-                Foglio5.Cells(i + 1, j) = CmplStr.Carichi(i, j)
+                Foglio5.Cells(i + 1, j) = CompilaStruttura.Carichi(i, j)
             Next
         Next
         Foglio6 = BSheet.Sheets.Add
         Foglio6.Name = "Comb Carichi"
         ' Combination headers are copied without the "Vuoto" filter.
         For j = 1 To 22
-            Foglio6.Cells(1, j) = CLC.Combinazioni(0, j)
+            Foglio6.Cells(1, j) = Calcolo.Combinazioni(0, j)
         Next
         For i = 1 To TrovaFineFoglioSollecitazioni - 1
             For j = 1 To 22
-                Foglio6.Cells(i + 1, j) = CLC.Combinazioni(i, j)
+                Foglio6.Cells(i + 1, j) = Calcolo.Combinazioni(i, j)
             Next
         Next
         ' The result sheets are added only when SpiaCalcolo is True.
-        If CmplStr.SpiaCalcolo = True Then
+        If CompilaStruttura.SpiaCalcolo = True Then
             Foglio7 = BSheet.Sheets.Add
             Foglio8 = BSheet.Sheets.Add
             Foglio7.Name = "Sollecitazioni"
@@ -188,7 +188,7 @@ eseguito2:
             ' The force rows follow the count from MatriceElementiGlob, not the count from TrePil.
             For i = 1 To FinefoglioGlob
                 For j = 1 To 20
-                    Foglio7.Cells(i + 1, j) = CLC.RisultatiSollecitazioni(i, j)
+                    Foglio7.Cells(i + 1, j) = Calcolo.RisultatiSollecitazioni(i, j)
                 Next
             Next
             Foglio7.Cells(1, 1) = "Elemento"
@@ -220,7 +220,7 @@ eseguito2:
                     ' Each node has six displacement rows stored one after another in
                     ' AusilioDefGlob, so node i uses rows 6i-5 to 6i of column 2. For example,
                     ' node 3 reads rows 13 to 18 into defX to rotZ.
-                    Foglio8.Cells(i + 1, j + 2) = CLC.AusilioDefGlob(6 * i - 5 + j, 2)
+                    Foglio8.Cells(i + 1, j + 2) = Calcolo.AusilioDefGlob(6 * i - 5 + j, 2)
                 Next
             Next
         End If

@@ -10,14 +10,14 @@ Imports System.Runtime.InteropServices
 Imports Autodesk.AutoCAD.Colors
 Imports System.Math
 
-Partial Module MdlCLC
+Partial Module CalcoloModale
 
 
     ''' <summary>
     ''' Rebuilds NodiMdl and MatriceTRePILMdl from Nodi and MatriceTRePIL, then invalidates the
     ''' previous analysis.
     ''' </summary>
-    Sub AggStrGlbxMdl()
+    Sub AggiornaStrutturaGlobalexModale()
         '______________________________________________________________________________________________________________________________________
         '            'Aggiorna Struttura Globale x Modifiche                                                                               '
         '______________________________________________________________________________________________________________________________________
@@ -175,7 +175,7 @@ Partial Module MdlCLC
                         NodiMdl(CtrNodFond, C) = Nodi(K, C)
                     Next
                     ' Every kept support becomes NodoBloc with columns 20-25 at 0.
-                    ' ClcxMATGLOBMdleMASSGlob then locks all six of its DOFs.
+                    ' CalcoloxMATGLOBModaleMASSGlob then locks all six of its DOFs.
                     NodiMdl(CtrNodFond, 2) = "NodoBloc"
                     For C = 0 To 5
                         NodiMdl(CtrNodFond, 20 + C) = 0
@@ -252,10 +252,10 @@ Partial Module MdlCLC
         Next
         SpiaAggiornaMdl = True
         '*********************************************************************************************************
-        SpiaClcxMATGLOBMdleMASSGlob = False
+        SpiaCalcoloxMATGLOBModaleMASSGlob = False
     End Sub
 
-    Sub ClcxMATGLOBMdleMASSGlob()
+    Sub CalcoloxMATGLOBModaleMASSGlob()
         '******************************************************************************************************
         'Calcola la Matrice di Rigidezza Globale e la Matrice delle Masse del Modello
         Dim CtrNod As Integer
@@ -412,11 +412,11 @@ Partial Module MdlCLC
             Next
 
             'Coefficiente della combinazione scelta
-            For CtrComb = 1 To UBound(CLC.Combinazioni, 1)
+            For CtrComb = 1 To UBound(Calcolo.Combinazioni, 1)
                 ' PesoLin is multiplied by column 4 of every combination row whose name equals the
                 ' one chosen in the combo box.
-                If START.PRINCIPALE.ComboBoxCalcCombcar.Text = CLC.Combinazioni(CtrComb, 2) Then
-                    PesoLin = PesoLin * CLC.Combinazioni(CtrComb, 4)
+                If START.PRINCIPALE.ComboBoxCalcCombcar.Text = Calcolo.Combinazioni(CtrComb, 2) Then
+                    PesoLin = PesoLin * Calcolo.Combinazioni(CtrComb, 4)
                 End If
             Next
 
@@ -431,7 +431,7 @@ Partial Module MdlCLC
 
             'Matrice di Rigidezza Locale
             If TipoElm = "Tr e Pil" Then
-                MatRgdzLoc = MtrRgdzVttCrch.MtrRgdzGeneral2(Lungh, ModG, ModE, Area, InerX, InerY, InerZ, FattTaglio, Svinc1, Svinc2, Svinc3, Svinc4, Svinc5, Svinc6)
+                MatRgdzLoc = MatriceRigidezzaVettoreCarichi.MatriceRigidezzaGeneral2(Lungh, ModG, ModE, Area, InerX, InerY, InerZ, FattTaglio, Svinc1, Svinc2, Svinc3, Svinc4, Svinc5, Svinc6)
             End If
 
             Xi = MatriceTRePILMdl(Elm, 8)
@@ -531,15 +531,15 @@ Partial Module MdlCLC
                 CarElm = 0
                 For PresCar = 1 To CtrCar - 1
                     If MatriceTRePILMdl(Elm, ColCar) = Carichi(PresCar, 2) Then
-                        For CtrComb = 1 To UBound(CLC.Combinazioni, 1)
-                            If START.PRINCIPALE.ComboBoxCalcCombcar.Text = CLC.Combinazioni(CtrComb, 2) Then
+                        For CtrComb = 1 To UBound(Calcolo.Combinazioni, 1)
+                            If START.PRINCIPALE.ComboBoxCalcCombcar.Text = Calcolo.Combinazioni(CtrComb, 2) Then
                                 For ColComb = 5 To 21
                                     ' Odd columns 5-21 of a combination hold load names, and the
                                     ' next column holds the coefficient. When several match, the
                                     ' last one wins.
                                     If ColComb = 5 Or ColComb = 7 Or ColComb = 9 Or ColComb = 11 Or ColComb = 13 Or ColComb = 15 Or ColComb = 17 Or ColComb = 19 Or ColComb = 21 Then
-                                        If Carichi(PresCar, 2) = CLC.Combinazioni(CtrComb, ColComb) Then
-                                            CarElm = CLC.Combinazioni(CtrComb, ColComb + 1) * MatriceElementiGlob(Elm, ColCar + 14)
+                                        If Carichi(PresCar, 2) = Calcolo.Combinazioni(CtrComb, ColComb) Then
+                                            CarElm = Calcolo.Combinazioni(CtrComb, ColComb + 1) * MatriceElementiGlob(Elm, ColCar + 14)
                                         End If
                                     End If
                                 Next
@@ -572,7 +572,7 @@ Partial Module MdlCLC
                 For Cl = 0 To 5
                     ' Component Rg of node N (0-2 translations, 3-5 rotations) is global DOF
                     ' 6*N-5+Rg. For example, node 3 uses rows 13-18. This relies on node numbers
-                    ' equalling NodiMdl row indices, as AggStrGlbxMdl sets them.
+                    ' equalling NodiMdl row indices, as AggiornaStrutturaGlobalexModale sets them.
                     MATGLOBMdl(6 * NodoI - 5 + Rg, 6 * NodoI - 5 + Cl) = MATGLOBMdl(6 * NodoI - 5 + Rg, 6 * NodoI - 5 + Cl) + MatRgdzGlob(1 + Rg, 1 + Cl)
                     MATGLOBMdl(6 * NodoI - 5 + Rg, 6 * NodoJ - 5 + Cl) = MATGLOBMdl(6 * NodoI - 5 + Rg, 6 * NodoJ - 5 + Cl) + MatRgdzGlob(1 + Rg, 7 + Cl)
                     MATGLOBMdl(6 * NodoJ - 5 + Rg, 6 * NodoI - 5 + Cl) = MATGLOBMdl(6 * NodoJ - 5 + Rg, 6 * NodoI - 5 + Cl) + MatRgdzGlob(7 + Rg, 1 + Cl)
@@ -685,7 +685,7 @@ Partial Module MdlCLC
 
         spiaMatGlobMdl_Labile = False
         If spiaMatGlobMdl_Labile Then
-            SpiaClcxMATGLOBMdleMASSGlob = False
+            SpiaCalcoloxMATGLOBModaleMASSGlob = False
         Else
             ' Because MassGlobinv is diagonal, M^-1 x K is K with row r scaled by 1/M(r,r). Cells
             ' start as Nothing after the ReDim, and each receives a single term.
@@ -694,10 +694,10 @@ Partial Module MdlCLC
                     MassGlobinvxMATGLOBMdl(Riga, Colonna) = MassGlobinvxMATGLOBMdl(Riga, Colonna) + MassGlobinv(Riga, Riga) * MATGLOBMdl(Riga, Colonna)
                 Next
             Next
-            ' SpstMdl requires this flag. ElmnSpstMdl and ClcMassModPartecip2 accept either this
+            ' SpostataModale requires this flag. EliminaSpostataModale and CalcoloMassaModalePartecipante2 accept either this
             ' flag or the Velox one.
-            SpiaClcxMATGLOBMdleMASSGlob = True
-            SpiaClcxMATGLOBMdleMASSGlobVelox = False
+            SpiaCalcoloxMATGLOBModaleMASSGlob = True
+            SpiaCalcoloxMATGLOBModaleMASSGlobVelox = False
         End If
     End Sub
 
@@ -705,7 +705,7 @@ Partial Module MdlCLC
     ''' Draws the first N mode shapes, mode n on layer SpostataModale followed by n. Layers
     ''' SpostataModale1 to SpostataModale100 are removed first.
     ''' </summary>
-    Sub SpstMdl()
+    Sub SpostataModale()
         '******************************************************************************************************
         'Disegna lo Spostamento deformato del telaio e aggiunge elementi Layer Spostamenti
         'Disegna lo spostamento Modale Numero Definito..
@@ -714,7 +714,7 @@ Partial Module MdlCLC
 
         ''***********************************
         'Verifica che la struttura sia stata analizzata
-        If SpiaClcxMATGLOBMdleMASSGlob = False Then
+        If SpiaCalcoloxMATGLOBModaleMASSGlob = False Then
             If START.PRINCIPALE.RadioButton1.Checked = True Then
                 MsgBox(" La Struttura deve essere prima analizzata")
             Else
@@ -979,7 +979,7 @@ Partial Module MdlCLC
         Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor.Regen()
         '&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&&
     End Sub
-    Sub ElmnSpstMdl()
+    Sub EliminaSpostataModale()
         'Modulo che elimina le Spostate Modali Dal Disegno 
         'Verificato OK 11/02/2015
 
@@ -990,7 +990,7 @@ Partial Module MdlCLC
         Dim doc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
         Dim db As Database = doc.Database
 
-        If SpiaClcxMATGLOBMdleMASSGlob = False And SpiaClcxMATGLOBMdleMASSGlobVelox = False Then
+        If SpiaCalcoloxMATGLOBModaleMASSGlob = False And SpiaCalcoloxMATGLOBModaleMASSGlobVelox = False Then
             A = "Non ci sono spostate modali aggiornate da eliminare. Eliminare quelle visibili?"
             ' 20 + 256 gives Yes/No buttons with the critical icon and No as the default button.
             F = 20 + 256
@@ -1091,7 +1091,7 @@ Partial Module MdlCLC
     ''' For each mode, this estimates the effective mass along X and reports how many modes reach
     ''' 85% of their sum.
     ''' </summary>
-    Sub ClcMassModPartecip2()
+    Sub CalcoloMassaModalePartecipante2()
         Dim MassaSismicaEffettiva As Double
         Dim MassEfftvafraieModiChiest As Double
 
@@ -1112,7 +1112,7 @@ Partial Module MdlCLC
 
         Dim PresenzaDatoMusDCostante As Single
 
-        If SpiaClcxMATGLOBMdleMASSGlob = False And SpiaClcxMATGLOBMdleMASSGlobVelox = False Then
+        If SpiaCalcoloxMATGLOBModaleMASSGlob = False And SpiaCalcoloxMATGLOBModaleMASSGlobVelox = False Then
             MsgBox("Lanciare Analisi Modale")
             Exit Sub
         End If
@@ -1146,8 +1146,8 @@ Partial Module MdlCLC
 
             SommaAutovsq = 0
             MassGamma = 0
-            ' The stride of 6 DOFs per node is set only when SpiaClcxMATGLOBMdleMASSGlob is True.
-            If SpiaClcxMATGLOBMdleMASSGlob = True Then
+            ' The stride of 6 DOFs per node is set only when SpiaCalcoloxMATGLOBModaleMASSGlob is True.
+            If SpiaCalcoloxMATGLOBModaleMASSGlob = True Then
                 '>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>
                 'cambiare questo inserendo lo stesso numero di modi come nodi liberi(6x NodiLiberi)
                 'se la prima matrice e solo di spostamento in direzione X

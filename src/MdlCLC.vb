@@ -10,7 +10,7 @@ Imports Autodesk.AutoCAD.Colors
 Imports System.Math
 
 
-Partial Module MdlCLC
+Partial Module CalcoloModale
 
 
     'Variabili Definitive
@@ -21,9 +21,9 @@ Partial Module MdlCLC
     Public MassGlobinvxMATGLOBMdl(,) As Object
     Public Autovalori(,) As Object
     Public Autovettori(,) As Object
-    Public SpiaClcxMATGLOBMdleMASSGlob As Boolean
+    Public SpiaCalcoloxMATGLOBModaleMASSGlob As Boolean
     Public SpiaAggiornaMdl As Boolean
-    Public SpiaClcxMATGLOBMdleMASSGlobVelox As Boolean
+    Public SpiaCalcoloxMATGLOBModaleMASSGlobVelox As Boolean
     Public MassaTotale As Double
     Public MassaPartecipante() As Double
     Public spiaMatGlobMdl_Labile As Boolean
@@ -31,7 +31,7 @@ Partial Module MdlCLC
     Public NumSpostate As Integer
 
     ''' <summary>
-    ''' Set to 1 when ClcxMATGLOBMdleMASSGlob starts, and to 0 when the model exceeds 50 nodes and
+    ''' Set to 1 when CalcoloxMATGLOBModaleMASSGlob starts, and to 0 when the model exceeds 50 nodes and
     ''' no matrices are rebuilt.
     ''' </summary>
     Public impedimento50nodi As Integer
@@ -39,7 +39,7 @@ Partial Module MdlCLC
     'Variabili Ausiliarie
     Public MatriceTRePILMdl(1000, 50) As Object
     ''' <summary>
-    ''' After AggStrGlbxMdl, row K holds node K. Columns 3-5 hold coordinates, and columns 20-25
+    ''' After AggiornaStrutturaGlobalexModale, row K holds node K. Columns 3-5 hold coordinates, and columns 20-25
     ''' hold per-DOF flags where 1 leaves the DOF free.
     ''' </summary>
     Public NodiMdl(1000, 30) As Object

@@ -68,7 +68,7 @@ Partial Module Funzionalità
         End If
         ' Rebuilds the structure arrays first if they are not up to date, because Nodi and Carichi
         ' are read below.
-        If Not CmplStr.SpiaAggiorna Then CmplStr.AggStrGlb()
+        If Not CompilaStruttura.SpiaAggiorna Then CompilaStruttura.AggiornaStrutturaGlobale()
 
         ' Get the current document and database
         Dim acDoc As Document = Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument
@@ -130,16 +130,16 @@ Partial Module Funzionalità
         End Using
         '**************************************************************************************************
 
-        For i = 1 To UBound(CmplStr.Nodi)
-            If CmplStr.Nodi(i, 1) = Nothing Then Exit For
+        For i = 1 To UBound(CompilaStruttura.Nodi)
+            If CompilaStruttura.Nodi(i, 1) = Nothing Then Exit For
         Next i
-        For j = 1 To UBound(CmplStr.MatriceTRePIL)
-            If CmplStr.MatriceTRePIL(j, 1) = Nothing Then Exit For
+        For j = 1 To UBound(CompilaStruttura.MatriceTRePIL)
+            If CompilaStruttura.MatriceTRePIL(j, 1) = Nothing Then Exit For
         Next j
 
         ' IC stops at the first empty load row and is the search limit below.
-        For IC = 1 To UBound(CmplStr.Carichi)
-            If CmplStr.Carichi(IC, 1) = "" Then Exit For
+        For IC = 1 To UBound(CompilaStruttura.Carichi)
+            If CompilaStruttura.Carichi(IC, 1) = "" Then Exit For
         Next IC
 
 
@@ -174,9 +174,9 @@ Partial Module Funzionalità
             For NODO = 1 To kl
 
                 ' Columns 3 to 5 of Nodi hold the node's coordinates.
-                Dim X As Double = CmplStr.Nodi(NODO, 3)
-                Dim Y As Double = CmplStr.Nodi(NODO, 4)
-                Dim Z As Double = CmplStr.Nodi(NODO, 5)
+                Dim X As Double = CompilaStruttura.Nodi(NODO, 3)
+                Dim Y As Double = CompilaStruttura.Nodi(NODO, 4)
+                Dim Z As Double = CompilaStruttura.Nodi(NODO, 5)
                 Dim Xi(3), Xfi(3), Yi(3), Yfi(3), SX(3), SfX(3), SY(3), SfY(3) As Double
                 ' A larger scale factor gives shorter markers.
                 Dim qesY As Double = Val(START.PRINCIPALE.TextBoxScalaCarCon.Text)
@@ -188,19 +188,19 @@ Partial Module Funzionalità
                     ' Finds the load row whose name (column 2) is in this node slot. Columns 6 to
                     ' 11 of Nodi hold up to six load names per node, hence CAR 0 to 5.
                     For i = 1 To IC
-                        If CmplStr.Nodi(NODO, 6 + CAR) = CmplStr.Carichi(i, 2) Then Exit For
+                        If CompilaStruttura.Nodi(NODO, 6 + CAR) = CompilaStruttura.Carichi(i, 2) Then Exit For
                     Next i
 
                     If VediCarichiCombinazione Then
-                        For NomeCa = 1 To UBound(CLC.Combinazioni)
-                            If START.PRINCIPALE.TextBoxNomeCombCar.Text = CLC.Combinazioni(NomeCa, 2) Then
+                        For NomeCa = 1 To UBound(Calcolo.Combinazioni)
+                            If START.PRINCIPALE.TextBoxNomeCombCar.Text = Calcolo.Combinazioni(NomeCa, 2) Then
                                 ' Only the odd columns 5 to 21 of a combination row hold load
                                 ' names. A match draws the load. If the loop runs out, CAR2 is 22
                                 ' and the load is skipped. If no combination has the typed name,
                                 ' this filter skips nothing.
                                 For CAR2 = 5 To 21
                                     If ((CAR2 = 5) Or (CAR2 = 7) Or (CAR2 = 9) Or (CAR2 = 11) Or (CAR2 = 13) Or (CAR2 = 15) Or (CAR2 = 17) Or (CAR2 = 19) Or (CAR2 = 21)) Then
-                                        If CmplStr.Carichi(i, 2) = CLC.Combinazioni(NomeCa, CAR2) Then GoTo 900
+                                        If CompilaStruttura.Carichi(i, 2) = Calcolo.Combinazioni(NomeCa, CAR2) Then GoTo 900
                                     End If
                                 Next
                                 If CAR2 = 22 Then GoTo 50
@@ -209,18 +209,18 @@ Partial Module Funzionalità
                     End If
                     If START.PRINCIPALE.OptionButtonViewCarSoloConcen.Checked Then
                         ' In single-load mode only the load with the typed name is drawn.
-                        If START.PRINCIPALE.TextBoxNomeCarCon.Text <> CmplStr.Carichi(i, 2) Then GoTo 50
+                        If START.PRINCIPALE.TextBoxNomeCarCon.Text <> CompilaStruttura.Carichi(i, 2) Then GoTo 50
                     End If
 900:
 
                     'Carichi Concentrati 
-                    If Left(CmplStr.Carichi(i, 1), 7) = "CarConX" Then
+                    If Left(CompilaStruttura.Carichi(i, 1), 7) = "CarConX" Then
                         ' Column 1 of Carichi holds the load type prefix and column 3 its value. A
                         ' force arrow has L = value / scale. It runs from the tail at -L on its
                         ' axis to the tip at the node, then to a barb and back to the shaft at
                         ' L/10. With load 50 and scale 10: (X-5,Y,Z), (X,Y,Z), (X-0.5,Y-0.5,Z),
                         ' (X-0.5,Y,Z). A negative load puts the arrow on the positive side.
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = -NmN / qesY
                         SX(2) = 0
@@ -256,8 +256,8 @@ Partial Module Funzionalità
                         Next j
 
 
-                    ElseIf Left(CmplStr.Carichi(i, 1), 7) = "CarConY" Then
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                    ElseIf Left(CompilaStruttura.Carichi(i, 1), 7) = "CarConY" Then
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = 0
                         SX(2) = -NmN / qesY
@@ -293,8 +293,8 @@ Partial Module Funzionalità
                         Next j
 
 
-                    ElseIf Left(CmplStr.Carichi(i, 1), 7) = "CarConZ" Then
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                    ElseIf Left(CompilaStruttura.Carichi(i, 1), 7) = "CarConZ" Then
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = 0
                         SX(2) = 0
@@ -329,13 +329,13 @@ Partial Module Funzionalità
                             Yfi(j) = SfY(j) + BB(j)
                         Next j
 
-                    ElseIf Left(CmplStr.Carichi(i, 1), 7) = "CarMomX" Then
+                    ElseIf Left(CompilaStruttura.Carichi(i, 1), 7) = "CarMomX" Then
                         ' Moment marker in the node's YZ plane: start at +L along Y, apex at +|L|
                         ' along Z, end at -L along Y, then a tick back to -0.8L. Abs keeps the
                         ' apex on the +Z side, and the sign of the load swaps the ends, so the
                         ' tick side shows the direction. With load 50 and scale 10: (X,Y+5,Z),
                         ' (X,Y,Z+5), (X,Y-5,Z), (X,Y-4,Z).
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = 0
                         SX(2) = NmN / qesY
@@ -370,10 +370,10 @@ Partial Module Funzionalità
                             Yfi(j) = SfY(j) + BB(j)
                         Next j
 
-                    ElseIf Left(CmplStr.Carichi(i, 1), 7) = "CarMomY" Then
+                    ElseIf Left(CompilaStruttura.Carichi(i, 1), 7) = "CarMomY" Then
                         ' Same moment shape in the XZ plane: start at -L on X, apex at +|L| on Z,
                         ' end at +L on X, tick at +0.8L.
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = -NmN / qesY
                         SX(2) = 0
@@ -409,10 +409,10 @@ Partial Module Funzionalità
                         Next j
 
 
-                    ElseIf Left(CmplStr.Carichi(i, 1), 7) = "CarMomZ" Then
+                    ElseIf Left(CompilaStruttura.Carichi(i, 1), 7) = "CarMomZ" Then
                         ' Same moment shape in the XY plane: start at -L on Y, apex at +|L| on X,
                         ' end at +L on Y, tick at +0.8L.
-                        Dim NmN As Double = CmplStr.Carichi(i, 3)
+                        Dim NmN As Double = CompilaStruttura.Carichi(i, 3)
 
                         SX(1) = 0
                         SX(2) = -NmN / qesY

@@ -2,11 +2,11 @@
 ''' Every function here numbers degrees of freedom 1 to 12 in arrays declared with upper bound 12.
 ''' Index 0 is never written and stays Nothing. Entries are boxed Double values in Object arrays.
 ''' </summary>
-Module MtrRgdzVttCrch
+Module MatriceRigidezzaVettoreCarichi
 
 
     'geometria rigidezza e vettore carico elementi Generale
-    Public Function MtrRgdzGeneral(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal TipoEstremo_i As Integer, ByVal TipoEstremo_k As Integer)
+    Public Function MatriceRigidezzaGeneral(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal TipoEstremo_i As Integer, ByVal TipoEstremo_k As Integer)
         ' Builds the 12x12 local stiffness matrix for the end codes TipoEstremo_i and
         ' TipoEstremo_k. DOFs 1 to 6 belong to end i and 7 to 12 to end k, in the order axial,
         ' shear Y, shear Z, torsion, rotation Y, rotation Z, as the beam terms placed on them
@@ -350,9 +350,9 @@ Module MtrRgdzVttCrch
 
 
     'geometria rigidezza e vettore carico elementi Generale
-    Public Function MtrRgdzGeneral3(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal RigAxialXi As Double, ByVal RigTaglioYi As Double, ByVal RigTaglioZi As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigAxialXk As Double, ByVal RigTaglioYk As Double, ByVal RigTaglioZk As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double)
+    Public Function MatriceRigidezzaGeneral3(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal RigAxialXi As Double, ByVal RigTaglioYi As Double, ByVal RigTaglioZi As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigAxialXk As Double, ByVal RigTaglioYk As Double, ByVal RigTaglioZk As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double)
         ' Stiffness matrix with a factor per end and per DOF scaling the joint. The limits follow
-        ' from the formulas: with every factor 1 the result equals MtrRgdzIncInc, and a 0
+        ' from the formulas: with every factor 1 the result equals MatriceRigidezzaIncInc, and a 0
         ' rotational factor gives the hinged-end values.
         Dim i, j As Integer
         Dim LocRgdz(12, 12) As Object
@@ -450,8 +450,8 @@ Module MtrRgdzVttCrch
 
 
     'geometria rigidezza e vettore carico elementi Generale
-    Public Function MtrRgdzGeneral2(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double)
-        ' Stiffness matrix with rotational end factors only. Unlike MtrRgdzGeneral3, the axial and
+    Public Function MatriceRigidezzaGeneral2(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double)
+        ' Stiffness matrix with rotational end factors only. Unlike MatriceRigidezzaGeneral3, the axial and
         ' shear terms are not scaled by end factors.
         Dim i, j As Integer
         Dim LocRgdz(12, 12) As Object
@@ -741,7 +741,7 @@ Module MtrRgdzVttCrch
     'vettore carico elemento trave
     Public Function VettoreCarichiGeneral3(ByVal L As Double, ByVal CarX As Double, ByVal CarY As Double, ByVal CarZ As Double, ByVal Peso As Double, ByVal NTerAss As Double, ByVal seny As Double, ByVal cosy As Double, ByVal senx As Double, ByVal cosx As Double, ByVal RigAxialXi As Double, ByVal RigTaglioYi As Double, ByVal RigTaglioZi As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigAxialXk As Double, ByVal RigTaglioYk As Double, ByVal RigTaglioZk As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double, ByVal TipoNodo_i As Integer, ByVal TipoNodo_k As Integer)
 
-        ' Load vector for partial end fixity, with the factors read as in MtrRgdzGeneral3. In VB
+        ' Load vector for partial end fixity, with the factors read as in MatriceRigidezzaGeneral3. In VB
         ' "/" is floating-point division, so 1 / 2 and RigRotazZi / 8 are not truncated.
         Dim i As Integer
         Dim VttLoc(12) As Object
@@ -821,7 +821,7 @@ Module MtrRgdzVttCrch
     'vettore carico elemento trave
     Public Function VettoreCarichiGeneral2(ByVal L As Double, ByVal CarX As Double, ByVal CarY As Double, ByVal CarZ As Double, ByVal Peso As Double, ByVal seny As Double, ByVal cosy As Double, ByVal senx As Double, ByVal cosx As Double, ByVal RigRotazXi As Double, ByVal RigRotazYi As Double, ByVal RigRotazZi As Double, ByVal RigRotazXk As Double, ByVal RigRotazYk As Double, ByVal RigRotazZk As Double, ByVal TipoNodo_i As Integer, ByVal TipoNodo_k As Integer)
 
-        ' Load vector for rotational end factors, matching MtrRgdzGeneral2.
+        ' Load vector for rotational end factors, matching MatriceRigidezzaGeneral2.
         Dim i As Integer
         Dim VttLoc(12) As Object
 
@@ -906,7 +906,7 @@ Module MtrRgdzVttCrch
 
 
     'geometria rigidezza elementi
-    Public Function MtrRgdzIncInc(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
+    Public Function MatriceRigidezzaIncInc(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
         ' Fixed-fixed beam stiffness. Torsion is g*InerziaX/L, because FattForm is reset to 1.
         Dim i, j As Integer
         Dim LocRgdz(12, 12) As Object
@@ -970,7 +970,7 @@ Module MtrRgdzVttCrch
     ''' diagonal entries for Z translation, torsion and rotation about Y. Bending about Z and all
     ''' off-diagonal entries keep the plain fixed-fixed values.
     ''' </summary>
-    Public Function MtrRgdzFondazioni(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Base As Double, ByVal Kwink As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
+    Public Function MatriceRigidezzaFondazioni(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Base As Double, ByVal Kwink As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
         Dim i, j, n As Integer
 
         Dim LocRgdz(12, 12) As Object
@@ -1057,7 +1057,7 @@ Module MtrRgdzVttCrch
 
 
     ' geometria rigidezza aste caricate uniformemente
-    Public Function MtrRgdzCernCern(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
+    Public Function MatriceRigidezzaCernCern(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
         ' Pinned at both ends: only the axial entries are set, and every bending and torsion entry
         ' stays 0.
         Dim i, j As Integer
@@ -1090,7 +1090,7 @@ Module MtrRgdzVttCrch
     ''' Hinge at end i, fixed at end k. The rows for torsion and rotations at i stay 0. End k gets
     ''' the propped-cantilever values 3*e*I/L^3, 3*e*I/L^2 and 3*e*I/L.
     ''' </summary>
-    Public Function MtrRgdzCernInc(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
+    Public Function MatriceRigidezzaCernInc(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
         Dim i, j As Integer
         Dim LocRgdz(12, 12) As Object
 
@@ -1140,9 +1140,9 @@ Module MtrRgdzVttCrch
 
 
     ''' <summary>
-    ''' Fixed at end i, hinge at end k. This mirrors MtrRgdzCernInc, and torsion stays 0.
+    ''' Fixed at end i, hinge at end k. This mirrors MatriceRigidezzaCernInc, and torsion stays 0.
     ''' </summary>
-    Public Function MtrRgdzIncCern(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
+    Public Function MatriceRigidezzaIncCern(ByVal L As Double, ByVal g As Double, ByVal e As Double, ByVal Area As Double, ByVal InerziaX As Double, ByVal InerziaY As Double, ByVal InerziaZ As Double, ByVal FattForm As Double)
         Dim i, j As Integer
         Dim LocRgdz(12, 12) As Object
 

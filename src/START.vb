@@ -248,7 +248,7 @@ Partial Module START
 
         ' Called only once both material rows are fully filled. Each update call below likewise
         ' follows its own table.
-        CmplStr.AggiornaPerMateriali()
+        CompilaStruttura.AggiornaPerMateriali()
 
         Sezioni(1, 1) = "RETTANGOLARE"
         Sezioni(1, 2) = "Rett 30x50"
@@ -269,7 +269,7 @@ Partial Module START
         ' 50 · 30³ / 12 = 112500.
         Sezioni(1, 14) = 112500.0 ' MODULO J TORSIONALE
         Sezioni(1, 15) = "////" ' ANGOLO ASSE INCLINATO
-        CmplStr.AggiornaPerSezioni()
+        CompilaStruttura.AggiornaPerSezioni()
 
         Carichi(1, 1) = "CarZDisPer"
         Carichi(1, 2) = "Distr 200 kg/mq"
@@ -277,7 +277,7 @@ Partial Module START
         ' negative sign.
         Carichi(1, 3) = -0.02
         Carichi(1, 8) = "NoMassaSismica"
-        CmplStr.aggiornaPerCarichi()
+        CompilaStruttura.aggiornaPerCarichi()
 
         '       COMPILAZIONE SPONTANEA DEI DATI IPE e HE
         CompilaSezioniAcciaio()

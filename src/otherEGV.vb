@@ -9,8 +9,8 @@ Module otherEGV
     ''' <summary>
     ''' A is the matrix (index 0 unused). wr and wi get the real and imaginary parts of the
     ''' eigenvalues; with matz non-zero z gets the eigenvectors, one per column. The results also
-    ''' fill MdlCLC.Autovalori (column 2 the eigenvalue, omega squared, column 1 its imaginary part)
-    ''' and MdlCLC.Autovettori (column j the vector of eigenvalue j). ierr is 0, or the index of
+    ''' fill CalcoloModale.Autovalori (column 2 the eigenvalue, omega squared, column 1 its imaginary part)
+    ''' and CalcoloModale.Autovettori (column j the vector of eigenvalue j). ierr is 0, or the index of
     ''' the first eigenvalue that could not be found.
     ''' As the balancing of EISPACK's rg does, a row and column zero off the diagonal (a locked DOF:
     ''' stiffness 1, mass 1e-18) is isolated: its eigenvalue is A(i,i), its vector the unit vector
@@ -42,8 +42,8 @@ Module otherEGV
             Exit Sub
         End Try
 
-        ReDim MdlCLC.Autovalori(n, 2)
-        If matz <> 0 Then ReDim MdlCLC.Autovettori(n, n)
+        ReDim CalcoloModale.Autovalori(n, 2)
+        If matz <> 0 Then ReDim CalcoloModale.Autovettori(n, n)
         For j As Integer = 1 To n
             If j <= m Then
                 wr(j) = Evd.EigenValues(j - 1).Real
@@ -52,8 +52,8 @@ Module otherEGV
                 wr(j) = A(Isolati(j - m - 1), Isolati(j - m - 1))
                 wi(j) = 0
             End If
-            MdlCLC.Autovalori(j, 1) = wi(j)
-            MdlCLC.Autovalori(j, 2) = wr(j)
+            CalcoloModale.Autovalori(j, 1) = wi(j)
+            CalcoloModale.Autovalori(j, 2) = wr(j)
             If matz <> 0 Then
                 For i As Integer = 1 To n
                     z(i, j) = 0
@@ -66,7 +66,7 @@ Module otherEGV
                     z(Isolati(j - m - 1), j) = 1
                 End If
                 For i As Integer = 1 To n
-                    MdlCLC.Autovettori(i, j) = z(i, j)
+                    CalcoloModale.Autovettori(i, j) = z(i, j)
                 Next
             End If
         Next

@@ -31,7 +31,7 @@ Public Module Aiuto
     ''' </summary>
     Public Sub NuovoModello()
         NuovoDisegno()
-        For Each Modulo As Type In {GetType(STRUCTURA.START), GetType(STRUCTURA.CmplStr), GetType(STRUCTURA.CLC), GetType(STRUCTURA.MdlCLC)}
+        For Each Modulo As Type In {GetType(STRUCTURA.START), GetType(STRUCTURA.CompilaStruttura), GetType(STRUCTURA.Calcolo), GetType(STRUCTURA.CalcoloModale)}
             For Each Campo As FieldInfo In Modulo.GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
                 If Campo.IsLiteral OrElse Campo.IsInitOnly Then Continue For
                 Dim Valore As Object = Campo.GetValue(Nothing)

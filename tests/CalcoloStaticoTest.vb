@@ -1,7 +1,7 @@
 ' Update structure (Button17) and static calculation (Button18), with numbers from a hand
 ' calculation, and the models the result tests build.
-Imports STRUCTURA.CLC
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.Calcolo
+Imports STRUCTURA.CompilaStruttura
 
 Public Class CalcoloStaticoTest
 

@@ -28,8 +28,8 @@ Public Class CarichiTest
     Private Function Tabella() As String()
         Dim Righe As New List(Of String)
         Dim i As Integer = 1
-        While CmplStr.Carichi(i, 1) IsNot Nothing
-            Righe.Add(String.Join("|", CmplStr.Carichi(i, 1), CmplStr.Carichi(i, 2), CmplStr.Carichi(i, 3), CmplStr.Carichi(i, 8)))
+        While CompilaStruttura.Carichi(i, 1) IsNot Nothing
+            Righe.Add(String.Join("|", CompilaStruttura.Carichi(i, 1), CompilaStruttura.Carichi(i, 2), CompilaStruttura.Carichi(i, 3), CompilaStruttura.Carichi(i, 8)))
             i += 1
         End While
         Return Righe.ToArray()
@@ -283,7 +283,7 @@ Public Class CarichiTest
         For Each Punto In {"0,0,0", "400,0,0", "0,0,300", "400,0,300"}
             Nodo(Punto, True)
         Next
-        ' The foundation beam comes first: AggStrGlb splits it into three elements, so the beam is
+        ' The foundation beam comes first: AggiornaStrutturaGlobale splits it into three elements, so the beam is
         ' row 2 of MatriceTRePIL but row 4 of MatriceElementiGlob.
         Dim Fondazione As String = Comando("LINE 0,0,0 400,0,0")
         Scegli(P.ComboBoxTRFSez, "Rett 30x50")

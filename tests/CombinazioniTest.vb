@@ -1,11 +1,11 @@
-' Load combinations (Calcolo tab): Button64 (NvCombCar), ComboBoxCombCar, Button63 (ElmnCombCar),
+' Load combinations (Calcolo tab): Button64 (NuovaCombinazioneCarichi), ComboBoxCombCar, Button63 (EliminaCombinazioneCarichi),
 ' ComboBoxCalcCombcar, ButtonViewComboLoads and Button46.
 Imports System.Globalization
 Imports System.Threading
 Imports AcadHost
 Imports Autodesk.AutoCAD.DatabaseServices
 Imports Autodesk.AutoCAD.Geometry
-Imports STRUCTURA.CLC
+Imports STRUCTURA.Calcolo
 
 Public Class CombinazioniTest
 

@@ -44,7 +44,7 @@ Public Class EsportaExcelTest
         For Numero As Integer = 2 To 3
             Assert.Equal(Numero, Spostamenti.Cells(Numero + 1, 1))
             For k As Integer = 0 To 5
-                Assert.Equal(STRUCTURA.CLC.AusilioDefGlob(6 * Numero - 5 + k, 2), Spostamenti.Cells(Numero + 1, k + 2))
+                Assert.Equal(STRUCTURA.Calcolo.AusilioDefGlob(6 * Numero - 5 + k, 2), Spostamenti.Cells(Numero + 1, k + 2))
             Next
         Next
         Assert.True(CDbl(Spostamenti.Cells(4, 4)) < 0)

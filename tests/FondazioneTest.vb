@@ -1,8 +1,8 @@
 ' Foundation beams on Winkler soil: the calculation, the thermal axial force of restrained bars,
 ' and the diagrams of a foundation beam.
 Imports Autodesk.AutoCAD.DatabaseServices
-Imports STRUCTURA.CLC
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.Calcolo
+Imports STRUCTURA.CompilaStruttura
 
 Public Class FondazioneTest
 

@@ -1,8 +1,8 @@
-' The Fondazioni tab: Button15 (NvFnd with ControlloSchedaNvTRF), Button31 (ElmnElmnt) and
+' The Fondazioni tab: Button15 (NuovaFondazione with ControlloSchedaNuovaTRF), Button31 (EliminaElemento) and
 ' Button30 (CleanTRFBox).
 Imports AcadHost
 Imports Autodesk.AutoCAD.DatabaseServices
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 
 Public Class FondazioniTest
 
@@ -36,7 +36,7 @@ Public Class FondazioniTest
     End Sub
 
     <Fact>
-    Public Sub NvFndRifiutaSuddivisioniEKFuoriRegola()
+    Public Sub NuovaFondazioneRifiutaSuddivisioniEKFuoriRegola()
         NuovoModello()
         Dim Linea As String = TraveSuDueNodi()
         P.TextBoxTRFK.Text = "2.5"

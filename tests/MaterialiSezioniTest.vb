@@ -4,7 +4,7 @@
 ' the vertical axis; the X, Y, Z labels show 12, 13, 14.
 Imports System.Drawing
 Imports System.Threading
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 
 Public Class MaterialiSezioniTest
 

@@ -30,7 +30,7 @@ Public Class ModaleTest
     End Sub
 
     Private Function Periodo(Modo As Integer) As Double
-        Return 2 * Math.PI / Math.Sqrt(CDbl(STRUCTURA.MdlCLC.Autovalori(Modo, 2)))
+        Return 2 * Math.PI / Math.Sqrt(CDbl(STRUCTURA.CalcoloModale.Autovalori(Modo, 2)))
     End Function
 
     Private Function HaLayer(Nome As String) As Boolean
@@ -61,7 +61,7 @@ Public Class ModaleTest
         Combinazione("Sisma", "PESO PROPRIO", 1)
         P.TextBoxNumSpostModal.Text = "4"
         Clicca(P.Button45)
-        Assert.Equal(1.0E-18, CDbl(STRUCTURA.MdlCLC.MassGlob(1, 1)))
+        Assert.Equal(1.0E-18, CDbl(STRUCTURA.CalcoloModale.MassGlob(1, 1)))
         Assert.Equal(PrimoPeriodo, Periodo(1), 4)
     End Sub
 
@@ -87,7 +87,7 @@ Public Class ModaleTest
         Clicca(P.Button2, String.Join(" ", Maniglie))
         Clicca(P.Button45)
         Assert.Contains("massimo di 50 nodi", Messaggi.Last())
-        Assert.False(STRUCTURA.MdlCLC.SpiaClcxMATGLOBMdleMASSGlob)
+        Assert.False(STRUCTURA.CalcoloModale.SpiaCalcoloxMATGLOBModaleMASSGlob)
     End Sub
 
     <Fact>
@@ -115,8 +115,8 @@ Public Class ModaleTest
     Public Sub MassaPartecipanteRaggiunge85PerCentoConQuattroModi()
         Mensola()
         Clicca(P.Button48)
-        Assert.Equal(1.2929, STRUCTURA.MdlCLC.MassaPartecipante(2), 4)
-        Assert.Equal(0.4273, STRUCTURA.MdlCLC.MassaPartecipante(4), 4)
+        Assert.Equal(1.2929, STRUCTURA.CalcoloModale.MassaPartecipante(2), 4)
+        Assert.Equal(0.4273, STRUCTURA.CalcoloModale.MassaPartecipante(4), 4)
         Assert.Equal("4", P.Label131.Text)
         Assert.Equal("La precentuale dell'85% di massa attivata viene raggiunta con i primi 4 modi", Messaggi.Last())
     End Sub

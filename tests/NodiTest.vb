@@ -1,6 +1,6 @@
-' The Nodi tab: node types, Button2 (NvNd), ButtonEliminaNodo (ElmnNd) and Button1 (CleanNodiBox).
+' The Nodi tab: node types, Button2 (NuovoNodo), ButtonEliminaNodo (EliminaNodo) and Button1 (CleanNodiBox).
 Imports AcadHost
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 
 Public Class NodiTest
 
@@ -67,7 +67,7 @@ Public Class NodiTest
     End Sub
 
     <Fact>
-    Public Sub NvNdRifiutaUnCaricoInesistenteEIgnoraINonPunti()
+    Public Sub NuovoNodoRifiutaUnCaricoInesistenteEIgnoraINonPunti()
         NuovoModello()
         P.RadioButton2.Checked = True
         Dim Punto As String = Comando("POINT 0,0,0")

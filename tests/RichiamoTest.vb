@@ -1,6 +1,6 @@
 ' "Richiama Elemento" (Button16, RichiamaElemento): one picked Line or DBPoint fills its panel
 ' from the stored row.
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.CompilaStruttura
 
 Public Class RichiamoTest
 

@@ -80,7 +80,7 @@ Public Class SalvaApriTest
         Nodo("400,0,300")
         Fattori("1", "1", "0.7", "0.4", "1", "0.6", "0.3", "0.5", "1", "0.9", "0.8", "1")
         Asta("0,0,300", "400,0,300", "Rett 30x50", "Legno")
-        Dim Prima(,) As Object = CType(STRUCTURA.CmplStr.MatriceTRePIL.Clone(), Object(,))
+        Dim Prima(,) As Object = CType(STRUCTURA.CompilaStruttura.MatriceTRePIL.Clone(), Object(,))
         Clicca(P.Button17)
         Dim Primo As String = Temp("primo.xml")
         Salva(Primo)
@@ -94,12 +94,12 @@ Public Class SalvaApriTest
         Assert.Equal({"Aprendo un altro progetto i dati attuali andranno persi." & vbCrLf & "Procedere?", "Struttura Importata"}, Messaggi.ToArray())
         For r As Integer = 1 To 2
             For c As Integer = 38 To 49
-                Assert.Equal(CDbl(Prima(r, c)), CDbl(STRUCTURA.CmplStr.MatriceTRePIL(r, c)))
+                Assert.Equal(CDbl(Prima(r, c)), CDbl(STRUCTURA.CompilaStruttura.MatriceTRePIL(r, c)))
             Next
         Next
-        Assert.Equal("400|0|300|Legno", String.Join("|", STRUCTURA.CmplStr.Nodi(3, 3), STRUCTURA.CmplStr.Nodi(3, 4), STRUCTURA.CmplStr.Nodi(3, 5), STRUCTURA.CmplStr.MatriceTRePIL(2, 16)))
-        Assert.Equal(300.0, STRUCTURA.CmplStr.MatriceTRePIL(1, 14))
-        Assert.Equal("Rett 30x50|Legno|Distr 200 kg/mq|C1|1.5", String.Join("|", STRUCTURA.CmplStr.Sezioni(1, 2), STRUCTURA.CmplStr.Materiali(3, 2), STRUCTURA.CmplStr.Carichi(1, 2), STRUCTURA.CLC.Combinazioni(1, 2), STRUCTURA.CLC.Combinazioni(1, 6)))
+        Assert.Equal("400|0|300|Legno", String.Join("|", STRUCTURA.CompilaStruttura.Nodi(3, 3), STRUCTURA.CompilaStruttura.Nodi(3, 4), STRUCTURA.CompilaStruttura.Nodi(3, 5), STRUCTURA.CompilaStruttura.MatriceTRePIL(2, 16)))
+        Assert.Equal(300.0, STRUCTURA.CompilaStruttura.MatriceTRePIL(1, 14))
+        Assert.Equal("Rett 30x50|Legno|Distr 200 kg/mq|C1|1.5", String.Join("|", STRUCTURA.CompilaStruttura.Sezioni(1, 2), STRUCTURA.CompilaStruttura.Materiali(3, 2), STRUCTURA.CompilaStruttura.Carichi(1, 2), STRUCTURA.Calcolo.Combinazioni(1, 2), STRUCTURA.Calcolo.Combinazioni(1, 6)))
         Assert.Equal({"CALCESTRUZZO tipo", "ACCIAIO tipo", "Legno"}, P.ComboBoxMatPres.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
         Assert.Equal({"C1"}, P.ComboBoxCalcCombcar.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
 
@@ -126,8 +126,8 @@ Public Class SalvaApriTest
         Rispondi(DialogResult.No)
         Apri(Nome)
         Assert.Equal({"Struttura non importata", "Aprendo un altro progetto i dati attuali andranno persi." & vbCrLf & "Procedere?"}, Messaggi.ToArray())
-        Assert.Equal(400.0, STRUCTURA.CmplStr.MatriceTRePIL(2, 14))
-        Assert.Equal(3, STRUCTURA.CmplStr.Nodi(3, 1))
+        Assert.Equal(400.0, STRUCTURA.CompilaStruttura.MatriceTRePIL(2, 14))
+        Assert.Equal(3, STRUCTURA.CompilaStruttura.Nodi(3, 1))
     End Sub
 
     <Fact>
@@ -143,7 +143,7 @@ Public Class SalvaApriTest
         Apri(Nome)
         Nodo("0,0,0")
         Assert.Equal({"Struttura Importata"}, Messaggi.ToArray())
-        Assert.Equal("3|NodoLib|0|0|0", String.Join("|", Enumerable.Range(1, 5).Select(Function(c) STRUCTURA.CmplStr.Nodi(3, c))))
+        Assert.Equal("3|NodoLib|0|0|0", String.Join("|", Enumerable.Range(1, 5).Select(Function(c) STRUCTURA.CompilaStruttura.Nodi(3, c))))
     End Sub
 
     ''' <summary>A fixed node at the origin, a free one above it, the column between them carrying

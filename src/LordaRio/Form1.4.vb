@@ -15,32 +15,32 @@ Partial Public Class Form1
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         'NUOVO COMANDO TROVA PILASTRI
-        Call NvTrPil()
+        Call NuovaTravePilastro()
 
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Call NvNd()
+        Call NuovoNodo()
 
     End Sub
 
     Private Sub ButtonEliminaNodo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEliminaNodo.Click
 
-        Call ElmnNd()
+        Call EliminaNodo()
 
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
 
-        Call NvMt()
+        Call NuovoMateriale()
 
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        Call NvSzRtt()
+        Call NuovaSezioneRett()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Call ElmnElmnt()
+        Call EliminaElemento()
 
 
     End Sub
@@ -136,26 +136,26 @@ Partial Public Class Form1
 
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Call NvCrcDstr()
+        Call NuovoCaricoDistribuito()
 
 
     End Sub
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
-        Call NvCrcCnctr()
+        Call NuovoCaricoConcentrato()
 
     End Sub
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
-        Call NvCrcTerm()
+        Call NuovoCaricoTermico()
 
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        Call ElmnSz()
+        Call EliminaSezione()
 
 
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        Call ElmnMt()
+        Call EliminaMateriale()
 
 
     End Sub
@@ -279,34 +279,34 @@ Partial Public Class Form1
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         'ELIMINA CREATO POLILINEA CARICO DISTRIBUITO
-        Call ElmnCrc()
+        Call EliminaCarico()
     End Sub
 
     ''' <summary>
-    ''' Both this button and Button10 call ElmnCrc.
+    ''' Both this button and Button10 call EliminaCarico.
     ''' </summary>
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         'ELIMINA CREATO POLILINEA CARICO CONCENTRATO
-        Call ElmnCrc()
+        Call EliminaCarico()
 
     End Sub
 
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
-        Call AggStrGlb()
+        Call AggiornaStrutturaGlobale()
 
     End Sub
 
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
-        Call ClcStc()
+        Call CalcoloStatico()
 
     End Sub
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
-        Call NvFnd()
+        Call NuovaFondazione()
     End Sub
 
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call Dgr()
+        Call Diagrammi()
 
     End Sub
 
@@ -361,13 +361,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call EliminaDgr()
+        Call EliminaDiagrammi()
 
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         'ELIMINA CREATO POLILINEA CARICO CONCENTRATO
-        Call ElmnCrcCntr()
+        Call EliminaCaricoConcentrato()
 
     End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class Form1
 
     Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
         'ELIMINA ELEMENTO IN ELIMINA ELEMENTI
-        Call ElmnElmnt()
+        Call EliminaElemento()
     End Sub
 
     Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
@@ -395,26 +395,26 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Both this handler and Button19_Click call Dgr.
+    ''' Both this handler and Button19_Click call Diagrammi.
     ''' </summary>
     Private Sub Button19_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         'Disegna deformata di un elemento selezionato
-        Call Dgr()
+        Call Diagrammi()
     End Sub
 
     Private Sub Button27_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
-        Call EliminaDgr()
+        Call EliminaDiagrammi()
 
     End Sub
 
     Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button33.Click
-        Call NvSzPrs()
+        Call NuovaSezionePers()
 
     End Sub
 
 
     Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
-        Call ElmnSzPrs()
+        Call EliminaSezionePers()
 
     End Sub
 
@@ -436,13 +436,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button35.Click
-        Call Spst()
+        Call Spostata()
 
     End Sub
 
     Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
         'ELIMINA SPOSTAMENTO STAMPATO DA RISULTATI PER UN NODO
-        Call ElmnSpst()
+        Call EliminaSpostata()
     End Sub
 
     Private Sub Button36_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button36.Click

@@ -4,7 +4,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Button41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button41.Click
-        Call CmplStr.NvSzIHC()
+        Call CompilaStruttura.NuovaSezioneIHC()
 
     End Sub
 
@@ -18,25 +18,25 @@ Partial Public Class Form1
         Dim NomeSez_S As String
         ' Row 0 is skipped and column 0 holds the section name. The sub exits on the first match,
         ' so if a name appears twice, the first row wins.
-        For i_S = 1 To UBound(CmplStr.SezioniAcciaio, 1)
+        For i_S = 1 To UBound(CompilaStruttura.SezioniAcciaio, 1)
             NomeSez_S = START.PRINCIPALE.LabelNomeIPEHE.Text
-            If CmplStr.SezioniAcciaio(i_S, 0) = NomeSez_S Then
+            If CompilaStruttura.SezioniAcciaio(i_S, 0) = NomeSez_S Then
                 'INSERISCE NELLA FINESTRA INS NUOVA SEZIONE LE GENERICHE INERZIE
-                START.PRINCIPALE.LabelHIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 2)
-                START.PRINCIPALE.LabelBIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 3)
-                START.PRINCIPALE.LabelspessAnima.Text = CmplStr.SezioniAcciaio(i_S, 4)
-                START.PRINCIPALE.LabelspessAla.Text = CmplStr.SezioniAcciaio(i_S, 5)
-                START.PRINCIPALE.LabelAreaIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 8)
+                START.PRINCIPALE.LabelHIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 2)
+                START.PRINCIPALE.LabelBIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 3)
+                START.PRINCIPALE.LabelspessAnima.Text = CompilaStruttura.SezioniAcciaio(i_S, 4)
+                START.PRINCIPALE.LabelspessAla.Text = CompilaStruttura.SezioniAcciaio(i_S, 5)
+                START.PRINCIPALE.LabelAreaIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 8)
                 ' Column 19 can be empty for some sections. In that case the label shows "-"
                 ' instead of a blank.
-                If CmplStr.SezioniAcciaio(i_S, 19) <> Nothing Then
-                    START.PRINCIPALE.LabelDistBordBaricen.Text = CmplStr.SezioniAcciaio(i_S, 19)
+                If CompilaStruttura.SezioniAcciaio(i_S, 19) <> Nothing Then
+                    START.PRINCIPALE.LabelDistBordBaricen.Text = CompilaStruttura.SezioniAcciaio(i_S, 19)
                 Else
                     START.PRINCIPALE.LabelDistBordBaricen.Text = "-"
                 End If
-                START.PRINCIPALE.LabelIxIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 17)
-                START.PRINCIPALE.LabelIyIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 9)
-                START.PRINCIPALE.LabelIzIPEHE.Text = CmplStr.SezioniAcciaio(i_S, 13)
+                START.PRINCIPALE.LabelIxIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 17)
+                START.PRINCIPALE.LabelIyIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 9)
+                START.PRINCIPALE.LabelIzIPEHE.Text = CompilaStruttura.SezioniAcciaio(i_S, 13)
                 Exit Sub
             End If
         Next
@@ -46,7 +46,7 @@ Partial Public Class Form1
 
     Private Sub Button40_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button40.Click
         'SEZIONE IPE HE NELL'ELENCO DELLE SEZIONI IN CMPL STR
-        Call CmplStr.ElmnSzIHC()
+        Call CompilaStruttura.EliminaSezioneIHC()
 
     End Sub
 
@@ -85,7 +85,7 @@ Partial Public Class Form1
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
             'SE NELLA GRIGLIA CI SONO DATI VIENI EMESSO MESSAGGIO DI AVVISO PER CONFERMARE 
-            If CmplStr.MatriceTRePIL(1, 1) <> Nothing Then
+            If CompilaStruttura.MatriceTRePIL(1, 1) <> Nothing Then
                 Dim myString1 As String
                 Dim myString2 As String
                 Dim Mybox As Object
@@ -188,19 +188,19 @@ Partial Public Class Form1
 
         ' Export is refused only when both flags are False. Either flag being True is enough to
         ' continue.
-        If SpiaClcxMATGLOBMdleMASSGlob = False And SpiaClcxMATGLOBMdleMASSGlobVelox = False Then
+        If SpiaCalcoloxMATGLOBModaleMASSGlob = False And SpiaCalcoloxMATGLOBModaleMASSGlobVelox = False Then
             MsgBox("Non ci sono Valori da esportare. E' necessario lanciare una Analisi Modale.")
             Exit Sub
         End If
 
         Dim i_N As Integer
         'VERIFICA SE CI SONO STRUTTURA IN CMLPSTR
-        For i_N = 1 To UBound(CmplStr.Nodi, 1)
-            If CmplStr.Nodi(i_N, 1) = Nothing Then Exit For
+        For i_N = 1 To UBound(CompilaStruttura.Nodi, 1)
+            If CompilaStruttura.Nodi(i_N, 1) = Nothing Then Exit For
         Next
         ' i_N = 1 means the first node row is empty. So this branch catches an empty node
         ' table, or an empty first element row.
-        If i_N = 1 Or CmplStr.MatriceTRePIL(1, 1) = Nothing Then
+        If i_N = 1 Or CompilaStruttura.MatriceTRePIL(1, 1) = Nothing Then
             MsgBox("Nessuna struttura da Esportare")
             Exit Sub
 
@@ -243,7 +243,7 @@ Partial Public Class Form1
         'AUTOVALORI
         Dim i77 As Integer
 
-        For i77 = 1 To UBound(MdlCLC.Autovalori, 1)
+        For i77 = 1 To UBound(CalcoloModale.Autovalori, 1)
             ' Column 1 is the eigenvalue (ω²), column 2 is ω, and column 3 is the period 6.28/ω.
             ' For example, an eigenvalue of 100 gives ω = 10 and a period of 0.628. A zero
             ' eigenvalue gives an infinite period, and a negative one gives NaN.
@@ -274,21 +274,21 @@ Partial Public Class Form1
 
 
     Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
-        Call MdlCLC.SpstMdl()
+        Call CalcoloModale.SpostataModale()
 
     End Sub
 
     Private Sub Button43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button43.Click
         'Pulizia dati su spositazioni Modali
-        Call MdlCLC.ElmnSpstMdl()
+        Call CalcoloModale.EliminaSpostataModale()
 
     End Sub
 
 
     Private Sub Button45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button45.Click
 
-        ' This call runs before the node count below, which reads MdlCLC.NodiMdl.
-        Call MdlCLC.AggStrGlbxMdl()
+        ' This call runs before the node count below, which reads CalcoloModale.NodiMdl.
+        Call CalcoloModale.AggiornaStrutturaGlobalexModale()
 
         ' The early exits below leave the bar at its current value. Only the 50-node exit and the
         ' successful end reset it to 0.
@@ -297,8 +297,8 @@ Partial Public Class Form1
         Dim i_N As Integer
         Dim NodiTOTALI, NodiVINCOLATI As Integer
         'VERIFICA I NODI TOTALI DELLA STRUTTURA MODELLATA
-        For i_N = 1 To UBound(MdlCLC.NodiMdl, 1)
-            If MdlCLC.NodiMdl(i_N, 1) = Nothing Then Exit For
+        For i_N = 1 To UBound(CalcoloModale.NodiMdl, 1)
+            If CalcoloModale.NodiMdl(i_N, 1) = Nothing Then Exit For
         Next
 
         ' This counts the rows before the first empty one. If no row is empty, i_N is UBound + 1
@@ -308,7 +308,7 @@ Partial Public Class Form1
         Dim i1 As Integer
         For i1 = 1 To NodiTOTALI
             ' Only nodes marked "NodoBloc" are subtracted from the free nodes.
-            If MdlCLC.NodiMdl(i1, 2) = "NodoBloc" Then
+            If CalcoloModale.NodiMdl(i1, 2) = "NodoBloc" Then
                 NodiVINCOLATI = NodiVINCOLATI + 1
 
             End If
@@ -346,15 +346,15 @@ Partial Public Class Form1
             End If
 
             Dim i_C As Integer
-            For i_C = 1 To UBound(CLC.Combinazioni, 1)
-                If START.PRINCIPALE.ComboBoxCalcCombcar.Text = CLC.Combinazioni(i_C, 2) Then
+            For i_C = 1 To UBound(Calcolo.Combinazioni, 1)
+                If START.PRINCIPALE.ComboBoxCalcCombcar.Text = Calcolo.Combinazioni(i_C, 2) Then
                     Exit For
                 End If
             Next
 
             ' If the loop ran to the end without a match, the selected name is not in column 2 of
             ' the combinations.
-            If i_C = UBound(CLC.Combinazioni, 1) + 1 Then
+            If i_C = UBound(Calcolo.Combinazioni, 1) + 1 Then
 
                 MsgBox("Attivare una combinazione di carico esistente nel relativo pannello 'Combinazioni di Carico'.")
                 Exit Sub
@@ -362,20 +362,20 @@ Partial Public Class Form1
             End If
 
             Dim i3 As Integer
-            For i3 = 1 To UBound(CmplStr.Nodi, 1)
-                If CmplStr.Nodi(i3, 1) = Nothing Then Exit For
+            For i3 = 1 To UBound(CompilaStruttura.Nodi, 1)
+                If CompilaStruttura.Nodi(i3, 1) = Nothing Then Exit For
             Next
 
             'VERIFICA SE CI SONO STRUTTURA IN CMLPSTR
-            If CmplStr.Nodi(1, 1) = Nothing Or CmplStr.MatriceTRePIL(1, 1) = Nothing Then
+            If CompilaStruttura.Nodi(1, 1) = Nothing Or CompilaStruttura.MatriceTRePIL(1, 1) = Nothing Then
                 MsgBox("Nessuna struttura da analizzare")
                 Exit Sub
 
             End If
 
             Dim i4 As Integer
-            For i4 = 1 To UBound(CmplStr.MatriceTRePIL, 1)
-                If CmplStr.MatriceTRePIL(i4, 1) = Nothing Then Exit For
+            For i4 = 1 To UBound(CompilaStruttura.MatriceTRePIL, 1)
+                If CompilaStruttura.MatriceTRePIL(i4, 1) = Nothing Then Exit For
             Next
 
             ' i4 = 2 means only row 1 of MatriceTRePIL is filled, i.e. there is a single element.
@@ -386,7 +386,7 @@ Partial Public Class Form1
             End If
 
             'CHIAMA SUBROUTINE DI CALCOLO MATRICE DI MASSA GLOBALE
-            Call MdlCLC.ClcxMATGLOBMdleMASSGlob()
+            Call CalcoloModale.CalcoloxMATGLOBModaleMASSGlob()
 
             'VERIFICA NUMERO MASSIMO DI NODI E INTERROMPE ANALISI
             If impedimento50nodi = 0 Then
@@ -429,7 +429,7 @@ Partial Public Class Form1
             otherEGV.rg(Valore_A, lambda, Interchange, 1, A_bkp, 0)
 
             ' Reordering must follow rg, because it works on that call's results.
-            Call MdlCLC.RiordinoAutovalorieAutovettori()
+            Call CalcoloModale.RiordinoAutovalorieAutovettori()
 
 
             'PROGRESSBAR 100%
@@ -448,20 +448,20 @@ Partial Public Class Form1
 
     Private Sub Button48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button48.Click
 
-        Call MdlCLC.ClcMassModPartecip2()
+        Call CalcoloModale.CalcoloMassaModalePartecipante2()
 
     End Sub
 
 
     Private Sub Button51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button51.Click
         'SEZIONE TUBOLARE RETTANGOLARE NELL'ELENCO DELLE SEZIONI IN CMPL STR
-        Call CmplStr.NvSzTubRtt()
+        Call CompilaStruttura.NuovaSezioneTubRett()
 
     End Sub
 
     Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click
         'SEZIONE TUBOLARE RETTANGOLARE NELL'ELENCO DELLE SEZIONI IN CMPL STR
-        Call CmplStr.ElmnSzTubRett()
+        Call CompilaStruttura.EliminaSezioneTubRett()
 
     End Sub
 
@@ -470,20 +470,20 @@ Partial Public Class Form1
         START.PRINCIPALE.TextBoxNomeSezTubRett.Text = START.PRINCIPALE.ComboBoxSezPresTubRett.Text
 
         Dim i_S As Integer
-        For i_S = 1 To UBound(CmplStr.Sezioni, 1)
-            If CmplStr.Sezioni(i_S, 2) = START.PRINCIPALE.TextBoxNomeSezTubRett.Text Then
+        For i_S = 1 To UBound(CompilaStruttura.Sezioni, 1)
+            If CompilaStruttura.Sezioni(i_S, 2) = START.PRINCIPALE.TextBoxNomeSezTubRett.Text Then
                 'INSERISCE NELLA FINESTRA INS NUOVA SEZIONE LE GENERICHE INERZIE
-                START.PRINCIPALE.TextBoxBaseTubRett.Text = CmplStr.Sezioni(i_S, 3)
-                START.PRINCIPALE.TextBoxAltTubRett.Text = CmplStr.Sezioni(i_S, 4)
-                START.PRINCIPALE.TextBoxSpessBaseTubRett.Text = CmplStr.Sezioni(i_S, 9)
-                START.PRINCIPALE.TextBoxSpessAltTubRett.Text = CmplStr.Sezioni(i_S, 10)
+                START.PRINCIPALE.TextBoxBaseTubRett.Text = CompilaStruttura.Sezioni(i_S, 3)
+                START.PRINCIPALE.TextBoxAltTubRett.Text = CompilaStruttura.Sezioni(i_S, 4)
+                START.PRINCIPALE.TextBoxSpessBaseTubRett.Text = CompilaStruttura.Sezioni(i_S, 9)
+                START.PRINCIPALE.TextBoxSpessAltTubRett.Text = CompilaStruttura.Sezioni(i_S, 10)
                 ' Values are rounded to 2 decimals only for display; the array keeps the full
                 ' values. This loop has no exit, so if a name appears twice, the last matching row
                 ' wins.
-                START.PRINCIPALE.LabelAreaSezTubRett.Text = Math.Round(CmplStr.Sezioni(i_S, 11), 2)
-                START.PRINCIPALE.LabelInerziaXSezTubRett.Text = Math.Round(CmplStr.Sezioni(i_S, 12), 2)
-                START.PRINCIPALE.LabelInerziaYSezTubRett.Text = Math.Round(CmplStr.Sezioni(i_S, 13), 2)
-                START.PRINCIPALE.LabelInerziaZSezTubRett.Text = Math.Round(CmplStr.Sezioni(i_S, 14), 2)
+                START.PRINCIPALE.LabelAreaSezTubRett.Text = Math.Round(CompilaStruttura.Sezioni(i_S, 11), 2)
+                START.PRINCIPALE.LabelInerziaXSezTubRett.Text = Math.Round(CompilaStruttura.Sezioni(i_S, 12), 2)
+                START.PRINCIPALE.LabelInerziaYSezTubRett.Text = Math.Round(CompilaStruttura.Sezioni(i_S, 13), 2)
+                START.PRINCIPALE.LabelInerziaZSezTubRett.Text = Math.Round(CompilaStruttura.Sezioni(i_S, 14), 2)
 
             End If
         Next
@@ -492,7 +492,7 @@ Partial Public Class Form1
 
     Private Sub Button52_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button52.Click
 
-        Call CmplStr.ElmnSzCirc()
+        Call CompilaStruttura.EliminaSezioneCirc()
 
     End Sub
 
@@ -500,14 +500,14 @@ Partial Public Class Form1
 
     Private Sub Button53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button53.Click
         ' SEZIONE INSERIMENTO SEZIONI CIRCOLARE: INSERISCE NELL'ELENCO SEZIONI IN CMPL STR, SU FORM  E IN DB
-        Call CmplStr.NvSzCirc()
+        Call CompilaStruttura.NuovaSezioneCirc()
 
 
     End Sub
 
     Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
 
-        Call CmplStr.NvSzTubCirc()
+        Call CompilaStruttura.NuovaSezioneTubCirc()
 
     End Sub
 

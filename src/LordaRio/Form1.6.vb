@@ -12,17 +12,17 @@ Partial Public Class Form1
         ' walks rows 1 to n of Sezioni and never reads row 0. There is no Exit For, so if names
         ' repeat, the last matching row wins. If nothing matches, the fields keep their previous
         ' values.
-        For i = 1 To UBound(CmplStr.Sezioni)
+        For i = 1 To UBound(CompilaStruttura.Sezioni)
             ' Column 2 is matched as the name. Column 3 feeds the diameter box, column 11 the
             ' area, and columns 12 to 14 the three inertia labels.
-            If CmplStr.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezCirc.Text Then
-                START.PRINCIPALE.TextBoxDiamCirc.Text = CmplStr.Sezioni(i, 3)
+            If CompilaStruttura.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezCirc.Text Then
+                START.PRINCIPALE.TextBoxDiamCirc.Text = CompilaStruttura.Sezioni(i, 3)
                 ' Math.Round with no mode rounds half to even, so 0.125 shows as 0.12 and 3.14159
                 ' as 3.14.
-                START.PRINCIPALE.LabelAreaSezCirc.Text = Math.Round(CmplStr.Sezioni(i, 11), 2)
-                START.PRINCIPALE.LabelInerziaXSezCirc.Text = Math.Round(CmplStr.Sezioni(i, 12), 2)
-                START.PRINCIPALE.LabelInerziaYSezCirc.Text = Math.Round(CmplStr.Sezioni(i, 13), 2)
-                START.PRINCIPALE.LabelInerziaZSezCirc.Text = Math.Round(CmplStr.Sezioni(i, 14), 2)
+                START.PRINCIPALE.LabelAreaSezCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 11), 2)
+                START.PRINCIPALE.LabelInerziaXSezCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 12), 2)
+                START.PRINCIPALE.LabelInerziaYSezCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 13), 2)
+                START.PRINCIPALE.LabelInerziaZSezCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 14), 2)
             End If
         Next
     End Sub
@@ -30,21 +30,21 @@ Partial Public Class Form1
     Private Sub ComboBoxSezPresTubCirc_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxSezPresTubCirc.SelectedIndexChanged
         START.PRINCIPALE.TextBoxNomeSezTubCirc.Text = START.PRINCIPALE.ComboBoxSezPresTubCirc.Text
         Dim i As Integer
-        For i = 1 To UBound(CmplStr.Sezioni)
-            If CmplStr.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezTubCirc.Text Then
-                START.PRINCIPALE.TextBoxDiamTubCirc.Text = CmplStr.Sezioni(i, 3)
+        For i = 1 To UBound(CompilaStruttura.Sezioni)
+            If CompilaStruttura.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezTubCirc.Text Then
+                START.PRINCIPALE.TextBoxDiamTubCirc.Text = CompilaStruttura.Sezioni(i, 3)
                 ' Column 9 feeds the thickness box for the tube.
-                START.PRINCIPALE.TextBoxSpessTubCirc.Text = CmplStr.Sezioni(i, 9)
-                START.PRINCIPALE.LabelAreaSezTubCirc.Text = Math.Round(CmplStr.Sezioni(i, 11), 2)
-                START.PRINCIPALE.LabelInerziaXSezTubCirc.Text = Math.Round(CmplStr.Sezioni(i, 12), 2)
-                START.PRINCIPALE.LabelInerziaYSezTubCirc.Text = Math.Round(CmplStr.Sezioni(i, 13), 2)
-                START.PRINCIPALE.LabelInerziaZSezTubCirc.Text = Math.Round(CmplStr.Sezioni(i, 14), 2)
+                START.PRINCIPALE.TextBoxSpessTubCirc.Text = CompilaStruttura.Sezioni(i, 9)
+                START.PRINCIPALE.LabelAreaSezTubCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 11), 2)
+                START.PRINCIPALE.LabelInerziaXSezTubCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 12), 2)
+                START.PRINCIPALE.LabelInerziaYSezTubCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 13), 2)
+                START.PRINCIPALE.LabelInerziaZSezTubCirc.Text = Math.Round(CompilaStruttura.Sezioni(i, 14), 2)
             End If
         Next
     End Sub
 
     Private Sub Button54_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button54.Click
-        CmplStr.ElmnSzTubCirc()
+        CompilaStruttura.EliminaSezioneTubCirc()
     End Sub
 
     Private Sub TabPage9_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles TabPage9.Paint
@@ -104,11 +104,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button57_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button57.Click
-        CmplStr.NvSzT()
+        CompilaStruttura.NuovaSezioneT()
     End Sub
 
     Private Sub Button56_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button56.Click
-        CmplStr.ElmnSzT()
+        CompilaStruttura.EliminaSezioneT()
     End Sub
 
     Private Sub TabPage20_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles TabPage20.Paint
@@ -144,28 +144,28 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button59_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button59.Click
-        CmplStr.NvSzL()
+        CompilaStruttura.NuovaSezioneL()
     End Sub
 
     Private Sub Button58_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button58.Click
-        CmplStr.ElmnSzL()
+        CompilaStruttura.EliminaSezioneL()
     End Sub
 
     Private Sub ComboBoxSezPresT_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxSezPresT.SelectedIndexChanged
         START.PRINCIPALE.TextBoxNomeSezT.Text = START.PRINCIPALE.ComboBoxSezPresT.Text
         Dim i As Integer
-        For i = 1 To UBound(CmplStr.Sezioni)
-            If CmplStr.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezT.Text Then
+        For i = 1 To UBound(CompilaStruttura.Sezioni)
+            If CompilaStruttura.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezT.Text Then
                 ' For T and L sections, columns 3 and 4 feed the base and height boxes, and
                 ' columns 9 and 10 feed their thicknesses.
-                START.PRINCIPALE.TextBoxBaseT.Text = CmplStr.Sezioni(i, 3)
-                START.PRINCIPALE.TextBoxAltT.Text = CmplStr.Sezioni(i, 4)
-                START.PRINCIPALE.TextBoxSpessBaseT.Text = CmplStr.Sezioni(i, 9)
-                START.PRINCIPALE.TextBoxSpessAltT.Text = CmplStr.Sezioni(i, 10)
-                START.PRINCIPALE.LabelAreaSezT.Text = Math.Round(CmplStr.Sezioni(i, 11), 2)
-                START.PRINCIPALE.LabelInerziaXSezT.Text = Math.Round(CmplStr.Sezioni(i, 12), 2)
-                START.PRINCIPALE.LabelInerziaYSezT.Text = Math.Round(CmplStr.Sezioni(i, 13), 2)
-                START.PRINCIPALE.LabelInerziaZSezT.Text = Math.Round(CmplStr.Sezioni(i, 14), 2)
+                START.PRINCIPALE.TextBoxBaseT.Text = CompilaStruttura.Sezioni(i, 3)
+                START.PRINCIPALE.TextBoxAltT.Text = CompilaStruttura.Sezioni(i, 4)
+                START.PRINCIPALE.TextBoxSpessBaseT.Text = CompilaStruttura.Sezioni(i, 9)
+                START.PRINCIPALE.TextBoxSpessAltT.Text = CompilaStruttura.Sezioni(i, 10)
+                START.PRINCIPALE.LabelAreaSezT.Text = Math.Round(CompilaStruttura.Sezioni(i, 11), 2)
+                START.PRINCIPALE.LabelInerziaXSezT.Text = Math.Round(CompilaStruttura.Sezioni(i, 12), 2)
+                START.PRINCIPALE.LabelInerziaYSezT.Text = Math.Round(CompilaStruttura.Sezioni(i, 13), 2)
+                START.PRINCIPALE.LabelInerziaZSezT.Text = Math.Round(CompilaStruttura.Sezioni(i, 14), 2)
             End If
         Next
     End Sub
@@ -173,16 +173,16 @@ Partial Public Class Form1
     Private Sub ComboBoxSezPresL_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxSezPresL.SelectedIndexChanged
         START.PRINCIPALE.TextBoxNomeSezL.Text = START.PRINCIPALE.ComboBoxSezPresL.Text
         Dim i As Integer
-        For i = 1 To UBound(CmplStr.Sezioni)
-            If CmplStr.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezL.Text Then
-                START.PRINCIPALE.TextBoxBaseL.Text = CmplStr.Sezioni(i, 3)
-                START.PRINCIPALE.TextBoxAltL.Text = CmplStr.Sezioni(i, 4)
-                START.PRINCIPALE.TextBoxSpessBaseL.Text = CmplStr.Sezioni(i, 9)
-                START.PRINCIPALE.TextBoxSpessAltL.Text = CmplStr.Sezioni(i, 10)
-                START.PRINCIPALE.LabelAreaSezL.Text = Math.Round(CmplStr.Sezioni(i, 11), 2)
-                START.PRINCIPALE.LabelInerziaXSezL.Text = Math.Round(CmplStr.Sezioni(i, 12), 2)
-                START.PRINCIPALE.LabelInerziaYSezL.Text = Math.Round(CmplStr.Sezioni(i, 13), 2)
-                START.PRINCIPALE.LabelInerziaZSezL.Text = Math.Round(CmplStr.Sezioni(i, 14), 2)
+        For i = 1 To UBound(CompilaStruttura.Sezioni)
+            If CompilaStruttura.Sezioni(i, 2) = START.PRINCIPALE.TextBoxNomeSezL.Text Then
+                START.PRINCIPALE.TextBoxBaseL.Text = CompilaStruttura.Sezioni(i, 3)
+                START.PRINCIPALE.TextBoxAltL.Text = CompilaStruttura.Sezioni(i, 4)
+                START.PRINCIPALE.TextBoxSpessBaseL.Text = CompilaStruttura.Sezioni(i, 9)
+                START.PRINCIPALE.TextBoxSpessAltL.Text = CompilaStruttura.Sezioni(i, 10)
+                START.PRINCIPALE.LabelAreaSezL.Text = Math.Round(CompilaStruttura.Sezioni(i, 11), 2)
+                START.PRINCIPALE.LabelInerziaXSezL.Text = Math.Round(CompilaStruttura.Sezioni(i, 12), 2)
+                START.PRINCIPALE.LabelInerziaYSezL.Text = Math.Round(CompilaStruttura.Sezioni(i, 13), 2)
+                START.PRINCIPALE.LabelInerziaZSezL.Text = Math.Round(CompilaStruttura.Sezioni(i, 14), 2)
             End If
         Next
     End Sub
@@ -192,19 +192,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button62_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button62.Click
-        CLC.Defrmt()
+        Calcolo.Deformata()
     End Sub
 
     Private Sub Button61_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button61.Click
-        CLC.ElmnDefrmt()
+        Calcolo.EliminaDeformata()
     End Sub
 
     Private Sub Button64_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button64.Click
-        CLC.NvCombCar()
+        Calcolo.NuovaCombinazioneCarichi()
     End Sub
 
     Private Sub Button63_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button63.Click
-        CLC.ElmnCombCar()
+        Calcolo.EliminaCombinazioneCarichi()
     End Sub
 
 End Class

@@ -1,5 +1,5 @@
-Imports STRUCTURA.CLC
-Imports STRUCTURA.CmplStr
+Imports STRUCTURA.Calcolo
+Imports STRUCTURA.CompilaStruttura
 Imports STRUCTURA.Funzionalità
 Namespace LordaRio
 Partial Public Class Form1
@@ -131,8 +131,8 @@ Partial Public Class Form1
     'vedo la combinazione di carichi
     Private Sub ButtonViewComboLoads_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonViewComboLoads.Click
         Dim G As Integer
-        ' AggStrGlb is called only while SpiaAggiorna is False, before any name check.
-        If SpiaAggiorna = False Then Call AggStrGlb()
+        ' AggiornaStrutturaGlobale is called only while SpiaAggiorna is False, before any name check.
+        If SpiaAggiorna = False Then Call AggiornaStrutturaGlobale()
         If PRINCIPALE.TextBoxNomeCombCar.Text = "" Then
             ' RadioButton1 picks the message language: checked gives Italian, otherwise English.
             If PRINCIPALE.RadioButton1.Checked = True Then
