@@ -138,7 +138,7 @@ Partial Module CompilaStruttura
             If Carichi(i1, 1) = Nothing Then Exit For ' cerco la prima casella libera e mi fermo
         Next i1
 
-        ' Names are shared by every load kind in Carichi. A soil or concentrated load with this
+        ' Names are shared by every load kind in Carichi. A thermal or concentrated load with this
         ' name is also offered for redefinition here and gets a distributed type code. Only the
         ' first matching row is changed.
         For i2 = v1 To v2
@@ -240,7 +240,7 @@ Partial Module CompilaStruttura
 
     End Sub
     ''' <summary>
-    ''' Same flow as NuovoCaricoDistribuito for soil loads, writing columns 1 to 3 only.
+    ''' Same flow as NuovoCaricoDistribuito for thermal loads, writing columns 1 to 3 only.
     ''' </summary>
     Sub NuovoCaricoTermico()
         Dim lungh, i, i1, i2 As Integer
@@ -319,7 +319,7 @@ Partial Module CompilaStruttura
                     'PRINCIPALE.TextBoxCarTer.Text carico dato nella dialog
                     Carichi(i2, 3) = CDbl(START.PRINCIPALE.TextBoxCarTer.Text)
 
-                    ' Column 8 is never written for soil loads, so a redefined row keeps whatever
+                    ' Column 8 is never written for thermal loads, so a redefined row keeps whatever
                     ' seismic-mass flag it had before.
                     GoTo 1299
 
@@ -421,7 +421,7 @@ Partial Module CompilaStruttura
             Exit Sub
         End If
 
-        ' The whole table is compared, as in the distributed and soil routines.
+        ' The whole table is compared, as in the distributed and thermal routines.
         For i2 = v1 To v2
             '----Carichi(i2, 2)    --- nome  carico come inserito in tabella
             '----PRINCIPALE.TextBoxNomeCarCon.Text    ---nome del carico da inserire
