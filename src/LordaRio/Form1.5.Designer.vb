@@ -1,6 +1,0 @@
-Namespace LordaRio
-Partial Class Form1
-    Inherits System.Windows.Forms.Form
-
-End Class
-End Namespace
