@@ -565,13 +565,10 @@ Partial Module Calcolo
                     transT.AddNewlyCreatedDBObject(vtx3d, True)
                 Next
 
-                Dim Noe As String
-                Noe = "0"
-
                 ' Clayer is a database setting and outlives the transaction, so it is set back to
                 ' layer 0, which every drawing has. The layer that was current before the call is
                 ' not restored.
-                acCurDb.Clayer = Lt(Noe)
+                acCurDb.Clayer = Lt("0")
 
                 transT.Commit()
 

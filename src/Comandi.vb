@@ -386,11 +386,8 @@ Partial Module Funzionalità
             myPolylinesega.Erase()
 
 
-            Dim Blocco2 As String
-            Blocco2 = "0"
-
             ' Ripristina il layer 0 come layer corrente
-            acCurDb.Clayer = acL.Item(Blocco2)
+            acCurDb.Clayer = acL.Item("0")
             'Conclusione della transazione
             acTrans.Commit()
         Finally

@@ -140,11 +140,9 @@ Partial Module Funzionalità
         ' The current layer goes back to "0", which every drawing has, so later drawing does not
         ' land on the label layer.
         Using acTrans As Transaction = acCurDb.TransactionManager.StartTransaction()
-            Dim acLayer As String
-            acLayer = "0"
             Dim acLyrTbl As LayerTable
             acLyrTbl = acTrans.GetObject(acCurDb.LayerTableId, OpenMode.ForRead)
-            acCurDb.Clayer = acLyrTbl(acLayer)
+            acCurDb.Clayer = acLyrTbl("0")
             acTrans.Commit()
         End Using
         Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor.Regen()
@@ -285,11 +283,9 @@ Partial Module Funzionalità
         Next j
 
         Using acTrans As Transaction = acCurDb.TransactionManager.StartTransaction()
-            Dim acLayer As String
-            acLayer = "0"
             Dim acLyrTbl As LayerTable
             acLyrTbl = acTrans.GetObject(acCurDb.LayerTableId, OpenMode.ForRead)
-            acCurDb.Clayer = acLyrTbl(acLayer)
+            acCurDb.Clayer = acLyrTbl("0")
             acTrans.Commit()
         End Using
         Autodesk.AutoCAD.ApplicationServices.Core.Application.DocumentManager.MdiActiveDocument.Editor.Regen()

@@ -207,10 +207,8 @@ Partial Module Funzionalità
 
             acSol3DObj.Erase()
 
-            Dim LayName0 As String = "0"
-
             ' Makes layer "0" current again once the spheres are drawn.
-            acCurDb.Clayer = acLyrTbl(LayName0)
+            acCurDb.Clayer = acLyrTbl("0")
 
             acTrans.Commit()
 
