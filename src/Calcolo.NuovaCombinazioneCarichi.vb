@@ -816,7 +816,7 @@ Partial Module Calcolo
                     End If
                     ' Skips the append, so the redefined row is not written a second time as a new
                     ' one. The refresh still runs.
-                    GoTo NvCombOK
+                    GoTo NuovaCombinazioneOK
                 Else
                     ' Answering No leaves Combinazioni unchanged and skips the refresh. Factor
                     ' boxes already defaulted or cleared above stay as they are.
@@ -918,7 +918,7 @@ Partial Module Calcolo
             Combinazioni(num, 22) = "/"
         End If
 
-NvCombOK:
+NuovaCombinazioneOK:
 
         ' Runs after every successful save, new or redefined, so data derived from Combinazioni is
         ' refreshed. Every failed check exits before this point.
