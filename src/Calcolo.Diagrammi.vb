@@ -268,25 +268,23 @@ Partial Module Calcolo
                 Dim b, b2, ybi, c1, aa, b1 As Double
 
                 ' With three segments the peak comes from the middle segment's row NumEl+1;
-                ' otherwise it comes from the comparisons below.
+                ' otherwise it is the largest at the inner segment ends, rows NumEl+1 to
+                ' NumEl+NumConci-2, taken anew for each element.
                 If NumConci = 3 Then
                     b = Math.Abs(RisultatiSollecitazioni(NumEl + 1, 9))
                     b2 = Math.Abs(RisultatiSollecitazioni(NumEl + 1, 15))
                 Else
                     'lo spicco parabolico prende in esame la tangente massima delle due estreme del singolo elemento senza traslazione
                     'In funzione del numero dei traslati però le variazioni rilevanti intermedie possono non essere comprese
+                    b = 0 : b2 = 0
                     For iConcio = 1 To NumConci - 2
-                        If Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 9)) > Math.Abs(RisultatiSollecitazioni(NumEl + iConcio - 1, 9)) Then
+                        If Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 9)) > b Then
                             b = Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 9))
-                        Else
-                            b = Math.Abs(RisultatiSollecitazioni(NumEl + iConcio - 1, 9))
                         End If
                     Next iConcio
                     For iConcio = 1 To NumConci - 2
-                        If Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 15)) > Math.Abs(RisultatiSollecitazioni(NumEl + iConcio - 1, 15)) Then
+                        If Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 15)) > b2 Then
                             b2 = Math.Abs(RisultatiSollecitazioni(NumEl + iConcio, 15))
-                        Else
-                            b2 = Math.Abs(RisultatiSollecitazioni(NumEl + iConcio - 1, 15))
                         End If
                     Next iConcio
                 End If

@@ -79,6 +79,21 @@ Public Class FondazioneTest
         Assert.Equal(CDbl(RisultatiSollecitazioni(3, 15)) / 1000, DellaTrave("Diagr My")(5).Z, 6)
         ' No torsion and no Mz in the foundation beam: those diagrams lie on its axis.
         Assert.All(DellaTrave("Diagr Mx").Concat(DellaTrave("Diagr Mz")), Sub(V) Assert.Equal({500.0, 0.0}, {V.Y, V.Z}))
+        ' Five pieces and a moment at the first end: the My peak, mid-beam where the shear is zero,
+        ' is the largest moment at the inner piece ends, here the first one, at 120.
+        NuovoModello()
+        CaricoConcentrato("N", "-10000", P.OptionButtonCarConZ)
+        CaricoConcentrato("M", "2000000", P.OptionButtonCarMomY)
+        P.ComboBoxNodiCarico1.Text = "N"
+        P.ComboBoxNodiCarico2.Text = "M"
+        NodoFondazione("0,500,0")
+        P.ComboBoxNodiCarico2.Text = ""
+        NodoFondazione("600,500,0")
+        TraveFondazione("0,500,0", "600,500,0", "5")
+        Combinazione("C1", "PESO PROPRIO", 1, "N", 1, "M", 1)
+        Clicca(P.Button18)
+        Clicca(P.Button19)
+        Assert.Equal(Math.Abs(CDbl(RisultatiSollecitazioni(2, 9))) / 1000, DellaTrave("Diagr My")(5).Z, 6)
     End Sub
 
 End Class
