@@ -559,9 +559,9 @@ Module MatriceRigidezzaVettoreCarichi
             ElseIf (TipoNodo_i = 1 And TipoNodo_k = 0) Then
                 VttLoc(1) = 0
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 1) Then
-                VttLoc(1) = Peso * L * seny
+                VttLoc(1) = -Peso * L * seny
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 0) Then
-                VttLoc(1) = Peso * L * seny / 2
+                VttLoc(1) = -Peso * L * seny / 2
             End If
         Else
             VttLoc(1) = 0
@@ -647,13 +647,13 @@ Module MatriceRigidezzaVettoreCarichi
             End If
         ElseIf seny > 0 Then
             If (TipoNodo_i = 1 And TipoNodo_k = 1) Then
-                VttLoc(7) = Peso * L * seny
+                VttLoc(7) = -Peso * L * seny
             ElseIf (TipoNodo_i = 1 And TipoNodo_k = 0) Then
-                VttLoc(7) = Peso * L * seny
+                VttLoc(7) = -Peso * L * seny
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 1) Then
                 VttLoc(7) = 0
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 0) Then
-                VttLoc(7) = Peso * L * seny / 2
+                VttLoc(7) = -Peso * L * seny / 2
             End If
         Else
             VttLoc(7) = 0
