@@ -757,13 +757,13 @@ Module MatriceRigidezzaVettoreCarichi
             VttLoc(1) = (-Peso * L * seny / 2 - Peso * L * seny / 2 * (1 - RigAxialXk)) * RigAxialXi + NTerAss * RigAxialXi * RigAxialXk
         ElseIf seny > 0 Then
             If (TipoNodo_i = 1 And TipoNodo_k = 1) Then
-                VttLoc(1) = 0
+                VttLoc(1) = NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 1 And TipoNodo_k = 0) Then
-                VttLoc(1) = 0
+                VttLoc(1) = NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 1) Then
-                VttLoc(1) = -Peso * L * seny
+                VttLoc(1) = -Peso * L * seny + NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 0) Then
-                VttLoc(1) = -Peso * L * seny / 2
+                VttLoc(1) = -Peso * L * seny / 2 + NTerAss * RigAxialXi * RigAxialXk
             End If
         Else
             VttLoc(1) = NTerAss * RigAxialXi * RigAxialXk
@@ -790,13 +790,13 @@ Module MatriceRigidezzaVettoreCarichi
             VttLoc(7) = (-Peso * L * seny / 2 - Peso * L * seny / 2 * (1 - RigAxialXi)) * RigAxialXk - NTerAss * RigAxialXi * RigAxialXk
         ElseIf seny > 0 Then
             If (TipoNodo_i = 1 And TipoNodo_k = 1) Then
-                VttLoc(7) = -Peso * L * seny
+                VttLoc(7) = -Peso * L * seny - NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 1 And TipoNodo_k = 0) Then
-                VttLoc(7) = -Peso * L * seny
+                VttLoc(7) = -Peso * L * seny - NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 1) Then
-                VttLoc(7) = 0
+                VttLoc(7) = -NTerAss * RigAxialXi * RigAxialXk
             ElseIf (TipoNodo_i = 0 And TipoNodo_k = 0) Then
-                VttLoc(7) = -Peso * L * seny / 2
+                VttLoc(7) = -Peso * L * seny / 2 - NTerAss * RigAxialXi * RigAxialXk
             End If
         Else
             VttLoc(7) = -NTerAss * RigAxialXi * RigAxialXk
