@@ -241,7 +241,8 @@ Partial Module CalcoloModale
 
                 MsgBox("L'elemento di coordinate:" & vbCrLf & "Xi=" & Xi & ", Yi=" & Yi & ", Zi=" & Zi & vbCrLf & "Xk=" & Xj & ", Yk=" & Yj & ", Zk= " & Zj & vbCrLf & " non ha nodi agli estremi.La struttura non è stata aggiornata.")
                 ' Elements already processed keep their new node numbers, and SpiaAggiornaMdl is
-                ' left unchanged.
+                ' left unchanged. The previous analysis no longer fits them.
+                SpiaCalcoloxMATGLOBModaleMASSGlob = False
                 Exit Sub
 
             End If
