@@ -16,7 +16,8 @@ Partial Public Module CompilaStruttura
             If Nodi(n1, 1) = Nothing Then Exit For
         Next
 
-        ' i stops at the first row whose column 1 is empty. The loops below run from 1 to i.
+        ' i stops at the first row whose column 1 is empty, or one past the last row when none
+        ' is. The loops below run over the filled rows, 1 to i - 1.
         For i = 1 To UBound(MatriceTRePil)
             If MatriceTRePil(i, 1) = Nothing Then Exit For
         Next
@@ -44,7 +45,7 @@ Partial Public Module CompilaStruttura
                         PuntoFinX = Math.Round(Lin.EndPoint.Coordinate(0), 2)
                         PuntoFinY = Math.Round(Lin.EndPoint.Coordinate(1), 2)
                         Con2Ang = Math.Round(Lin.EndPoint.Coordinate(2), 2)
-                        For N = 1 To i
+                        For N = 1 To i - 1
                             If MatriceTRePil(N, 8) = PuntoIniX And _
                                MatriceTRePil(N, 9) = PuntoIniY And _
                                 MatriceTRePil(N, 10) = Con1Ang And _
@@ -74,7 +75,7 @@ Partial Public Module CompilaStruttura
             tr.Commit()
         End Using
 
-        For N = 1 To i
+        For N = 1 To i - 1
             ' Commit happens only inside the flip branch. Rows that are not flipped leave the
             ' drawing unchanged.
             Using tr As Transaction = db.TransactionManager.StartTransaction()

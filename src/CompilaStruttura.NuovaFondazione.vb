@@ -184,7 +184,7 @@ NodoV2:
 
                 Else
                     'CONTROLLO SE L'ELEMENTO STA GIà ESISTENDO, NEL CASO, CHIEDE SE RISCRIVERLO
-                    For i = 1 To k2
+                    For i = 1 To k2 - 1
                         If MatriceTRePIL(i, 8) = xi And MatriceTRePIL(i, 9) = yi And MatriceTRePIL(i, 10) = zi And MatriceTRePIL(i, 11) = xk And MatriceTRePIL(i, 12) = yk And MatriceTRePIL(i, 13) = zk Then
                             If Controllo = False Then
                                 Dim bt As String
@@ -351,8 +351,16 @@ Continua:
                     If Nodi(z2, 3) = xk And Nodi(z2, 4) = yk And Nodi(z2, 5) = zk Then Exit For
                 Next
                 If z2 = j Then GoTo Continua2
-                ' Rows are appended at k2 with no resize, so MatriceTRePIL must already have a
-                ' free row for every new line.
+                ' Rows are appended at k2 with no resize; when no row is free the lines left get
+                ' none.
+                If k2 > UBound(MatriceTRePIL) Then
+                    If PRINCIPALE.RadioButton1.Checked = True Then
+                        MsgBox("Nessuna riga libera nella tabella degli elementi")
+                    Else
+                        MsgBox("No free row in the element table")
+                    End If
+                    Exit For
+                End If
                 MatriceTRePIL(k2, 4) = Nodi(z1, 1)
                 MatriceTRePIL(k2, 6) = Nodi(z2, 1)
                 MatriceTRePIL(k2, 1) = k2

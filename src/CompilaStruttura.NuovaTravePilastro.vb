@@ -218,7 +218,7 @@ Partial Module CompilaStruttura
                             Exit Sub
                         End If
                     End If
-                    For d = 1 To r
+                    For d = 1 To r - 1
                         ' An element is identified by its ordered ends: start against columns
                         ' 8-10, end against 11-13. A line drawn in the opposite direction does not
                         ' match the existing row and is treated as new.
@@ -261,7 +261,7 @@ Partial Module CompilaStruttura
                 ZK1 = Math.Round(mLine.EndPoint(2), 2)
 
                 ' elemento già presente: aggiornare i dati
-                For d = 1 To r
+                For d = 1 To r - 1
                     ' A matching row is updated in place. Its coordinates already equal the line,
                     ' so columns 8-13 are not rewritten.
                     If MatriceTRePIL(d, 8) = XI1 And MatriceTRePIL(d, 9) = YI1 And MatriceTRePIL(d, 10) = ZI1 And _
@@ -446,6 +446,14 @@ Partial Module CompilaStruttura
                         If Nodi(F, 3) = XK1 And Nodi(F, 4) = YK1 And Nodi(F, 5) = ZK1 Then Exit For
                     Next F
                     If F = J Then Continue For
+                    If r > UBound(MatriceTRePIL) Then
+                        If START.PRINCIPALE.RadioButton1.Checked = True Then
+                            MsgBox("Nessuna riga libera nella tabella degli elementi")
+                        Else
+                            MsgBox("No free row in the element table")
+                        End If
+                        Exit For
+                    End If
                     MatriceTRePIL(r, 4) = Nodi(I, 1)
                     MatriceTRePIL(r, 6) = Nodi(F, 1)
                     MatriceTRePIL(r, 1) = r

@@ -53,6 +53,24 @@ Public Class FondazioniTest
         Assert.Equal({"Inserire Nsuud come valore numerico", "Nsudd deve essere:  2 < Nsudd <= 10", "Nsudd deve essere:  2 < Nsudd <= 10",
                       "inserire K Winkler diverso da zero", "Usare il punto come separatore decimale per K Winkler"}, Messaggi.ToArray())
         Assert.Null(MatriceTRePIL(1, 1))
+
+        ' With every row of the element table taken, the beam is still redefined and a new line
+        ' is refused.
+        NuovoModello()
+        Linea = TraveSuDueNodi()
+        Clicca(P.Button2, Comando("POINT 0,300,0"))
+        P.TextBoxTRFNsudd.Text = "4"
+        P.TextBoxTRFK.Text = "2.5"
+        Clicca(P.Button15, Linea)
+        For Altra As Integer = 2 To UBound(MatriceTRePIL)
+            MatriceTRePIL(Altra, 1) = Altra
+        Next
+        P.TextBoxTRFNsudd.Text = "5"
+        Rispondi(DialogResult.Yes)
+        Clicca(P.Button15, Linea)
+        Clicca(P.Button15, Comando("LINE 0,0,0 0,300,0"))
+        Assert.Equal(5, MatriceTRePIL(1, 30))
+        Assert.Equal({"Uno  o più elementi sono già presenti in STRUCTURA. Ridefinire?", "Nessuna riga libera nella tabella degli elementi"}, Messaggi.ToArray())
     End Sub
 
     <Fact>
